@@ -1,0 +1,28 @@
+Imports System.Runtime.InteropServices
+Imports System.Drawing
+Imports Microsoft.VisualBasic
+Module Module1
+    ''' <summary>
+    ''' nIcons = 1 extracts one large and one small handle, starting at nIconIndex.
+    ''' </summary>
+    Public Declare Function ExtractIcon Lib "shell32.dll" Alias "ExtractIconExA" (ByVal lpszFile As String, ByVal nIconIndex As Integer, ByRef phiconLarge As Integer, ByRef phiconSmall As Integer, ByVal nIcons As Integer) As Integer
+
+    Function ReturnIcon(ByVal Path As String, ByVal Index As Integer, Optional ByVal small As Boolean = False) As Icon
+        Dim Micon As Integer
+        Dim Micon2 As Integer
+        ExtractIcon(Path, Index, Micon, Micon2, 1)
+        ' If Index yields no icon, the first icon in the file is tried.
+        If Micon = 0 Then ExtractIcon(Path, 0, Micon, Micon2, 1)
+        ' Only the large handle decides success. Nothing means neither index gave an icon.
+        If Not Micon = 0 Then
+            If True = small Then
+                Return Icon.FromHandle(Micon2)
+            Else
+                Return Icon.FromHandle(Micon)
+            End If
+        Else
+            Return Nothing
+        End If
+
+    End Function
+End Module
