@@ -530,8 +530,8 @@ Public Class ConversioneFile
                 IndiceImmagine.Add(exts(imgIndex).ToUpper, i)
             Else
                 i += 1
-                Dim Icoutilities As New FileIcon
-                icoConv.Images.Add(exts(imgIndex).ToUpper, Icoutilities.GetIcon("pdf"))
+                Dim Icoutilities As New IconaPerFile
+                icoConv.Images.Add(exts(imgIndex).ToUpper, Icoutilities.GetIcon("pdf", True, False))
                 IndiceImmagine.Add(exts(imgIndex).ToUpper, i)
             End If
         Next

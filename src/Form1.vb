@@ -31,18 +31,18 @@ Partial Public Class Form1
     Private WithEvents SplashScreenManager1 As SplashScreenManager ' to display the wait form
     Public gridDataList As BindingList(Of Person) = New BindingList(Of Person)
 
-    Private fullFileNameManuale As String
+    Friend fullFileNameManuale As String
 
     ''' <summary>
     ''' This flag drives both the save prompt on open and the asterisk in the title.
     ''' </summary>
-    Private blnManualProjectEdited As Boolean
+    Friend blnManualProjectEdited As Boolean
     ''' <summary>
     ''' It picks which generation routine iCreateManual runs, and whether a completion message is
     ''' shown.
     ''' </summary>
-    Private blnSkipGeneraExcel As Boolean
-    Private subFolderNoExcel As String
+    Friend blnSkipGeneraExcel As Boolean
+    Friend subFolderNoExcel As String
 
     Friend WithEvents iIDW_DXF As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents iIDW_DWG As DevExpress.XtraBars.BarButtonItem
@@ -55,6 +55,21 @@ Partial Public Class Form1
     Friend WithEvents siStatus As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents siInfo As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents infoInventorVersion As DevExpress.XtraBars.BarStaticItem
+
+    Private logdirtmp As String
+    ''' <summary>The template workbook of the manual, set by iLoadDoc and by opening a project.</summary>
+    Friend FullFileExcel As String
+    Private timerCount As Integer
+    Private msgEmptyTree As String
+    Private msgNoDrawingSelected As String
+    Private conv_msgtotCheckedIdw As String
+    Private conv_msgtotIdw As String
+    Private ActiveInventorVersion As String
+    Private msgApplicationCompatibleWith As String
+    Private msgOrHigher As String
+    Private msgPleasedownloadlatestservicepack As String
+    Private msgCouldNotFindDll As String
+    Private msgCheckForResourcesError As String
 #End Region
 
     ''''''''''''''''''''''''''''''''''''''' Form1 - New Application Initialization

@@ -6,7 +6,6 @@ Imports Inventor
 Partial Public Class Manuale
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Const xlEdgeRight As Integer = 10
 
 #Region "*** OLD ***"
 

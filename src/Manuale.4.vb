@@ -15,9 +15,6 @@ Imports DevExpress.XtraLayout
 Partial Public Class Manuale
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Const xlNone = -4142
-    Const xlAutomatic = -4105
-    Const xlInsideHorizontal = 12
 
 
     Public Sub PartListQuery(ByVal PercorsoFile As Object, ByRef riga As Object)

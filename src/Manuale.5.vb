@@ -17,7 +17,6 @@ Imports DevExpress.Utils.Menu
 Partial Public Class Manuale
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Const xlInsideHorizontal = 12
 
 
     Private Sub TreeList2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeList2.MouseDown

@@ -1,7 +1,6 @@
 Partial Public Class Manuale
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Private Const xlInsideVertical As Integer = 11
 
 #Region "Nuove procedure"
     Public Sub ppp(ByVal oDoc As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByVal tipo As String)

@@ -5,11 +5,11 @@ Module Module1
     ''' <summary>
     ''' nIcons = 1 extracts one large and one small handle, starting at nIconIndex.
     ''' </summary>
-    Public Declare Function ExtractIcon Lib "shell32.dll" Alias "ExtractIconExA" (ByVal lpszFile As String, ByVal nIconIndex As Integer, ByRef phiconLarge As Integer, ByRef phiconSmall As Integer, ByVal nIcons As Integer) As Integer
+    Public Declare Function ExtractIcon Lib "shell32.dll" Alias "ExtractIconExA" (ByVal lpszFile As String, ByVal nIconIndex As Integer, ByRef phiconLarge As IntPtr, ByRef phiconSmall As IntPtr, ByVal nIcons As Integer) As Integer
 
     Function ReturnIcon(ByVal Path As String, ByVal Index As Integer, Optional ByVal small As Boolean = False) As Icon
-        Dim Micon As Integer
-        Dim Micon2 As Integer
+        Dim Micon As IntPtr
+        Dim Micon2 As IntPtr
         ExtractIcon(Path, Index, Micon, Micon2, 1)
         ' If Index yields no icon, the first icon in the file is tried.
         If Micon = 0 Then ExtractIcon(Path, 0, Micon, Micon2, 1)

@@ -1,4 +1,4 @@
-Class Person
+Public Class Person
 
     Public Property FirstName() As String
     Public Property SecondName() As String

@@ -1,0 +1,192 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program on one UI thread, as its own message loop does, and answers the modal
+''' dialogs it opens (message boxes, file and folder dialogs, the trial dialog), so no test hangs.
+''' </summary>
+Public Module Ui
+    Private uiThread As Thread
+    Private host As Form
+    Private ReadOnly answers As New Queue(Of Func(Of Form, Boolean))
+    Private ReadOnly seen As New List(Of Form)
+    ''' <summary>The texts of the message boxes shown, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private mainForm As ToDoT.Form1
+
+    Private Sub Start()
+        If uiThread IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  host = New Form
+                                  Dim h = host.Handle
+                                  Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                  AddHandler timer.Tick, AddressOf Answer
+                                  timer.Start()
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs code on the UI thread and gives back its exception, if any.</summary>
+    Public Sub Run(action As Action)
+        Start()
+        Dim failure As Exception = Nothing
+        host.Invoke(Sub()
+                        Try
+                            action()
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                        Application.DoEvents()
+                    End Sub)
+        If failure IsNot Nothing Then Throw New TargetInvocationException(failure.Message, failure)
+    End Sub
+
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        Dim result As T
+        Run(Sub() result = f())
+        Return result
+    End Function
+
+    ''' <summary>The next modal dialog gets this answer (True when it answered).</summary>
+    Public Sub Expect(answer As Func(Of Form, Boolean))
+        SyncLock answers
+            answers.Enqueue(answer)
+        End SyncLock
+    End Sub
+
+    Public Sub ExpectMessage(result As DialogResult)
+        Expect(Function(f) If(IsMessageBox(f), Close(f, result), False))
+    End Sub
+
+    ''' <summary>Answers the next file or folder dialog with a path (Nothing cancels it).</summary>
+    Public Sub ExpectPath(path As String)
+        Expect(Function(f)
+                   Dim dialog = CommonDialogOf(f)
+                   If dialog Is Nothing Then Return False
+                   If path Is Nothing Then Return Close(f, DialogResult.Cancel)
+                   If TypeOf dialog Is FolderBrowserDialog Then
+                       Field(dialog, "selectedPath").SetValue(dialog, path)
+                   Else
+                       Field(dialog, "fileNames").SetValue(dialog, path.Split("|"c))
+                   End If
+                   Return Close(f, DialogResult.OK)
+               End Function)
+    End Sub
+
+    Public Function IsMessageBox(f As Form) As Boolean
+        Return f.GetType.Name = "MessageBoxForm"
+    End Function
+
+    Private Function CommonDialogOf(f As Form) As CommonDialog
+        For Each fi In f.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If GetType(CommonDialog).IsAssignableFrom(fi.FieldType) Then Return TryCast(fi.GetValue(f), CommonDialog)
+        Next
+        Return Nothing
+    End Function
+
+    Private Function Field(o As Object, name As String) As FieldInfo
+        Dim t = o.GetType
+        While t IsNot Nothing
+            Dim fi = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            If fi IsNot Nothing Then Return fi
+            t = t.BaseType
+        End While
+        Return Nothing
+    End Function
+
+    Public Function Close(f As Form, result As DialogResult) As Boolean
+        f.DialogResult = result
+        Return True
+    End Function
+
+    ''' <summary>Runs on every tick of the UI thread, inside any modal loop too.</summary>
+    Private Sub Answer(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) Then Continue For
+            seen.Add(f)
+            If IsMessageBox(f) Then Messages.Add(CStr(Field(f, "msgbox_text").GetValue(f)))
+            Dim answer As Func(Of Form, Boolean) = Nothing
+            SyncLock answers
+                If answers.Count > 0 Then answer = answers.Peek()
+            End SyncLock
+            If answer IsNot Nothing AndAlso answer(f) Then
+                SyncLock answers
+                    answers.Dequeue()
+                End SyncLock
+            ElseIf IsMessageBox(f) Then
+                Close(f, DialogResult.OK)
+            Else
+                Close(f, DialogResult.Cancel)
+            End If
+        Next
+        seen.RemoveAll(Function(f) Not f.Visible)
+    End Sub
+
+    ''' <summary>The program's main form, started once as the program starts it: the trial dialog is answered with Try.</summary>
+    Public ReadOnly Property Main As ToDoT.Form1
+        Get
+            If mainForm Is Nothing Then
+                Run(Sub()
+                        Expect(Function(f) TryClick(f, "cmdTry"))
+                        mainForm = ToDoT.My.MyProject.Forms.Form1
+                        mainForm.Show()
+                    End Sub)
+            End If
+            Return mainForm
+        End Get
+    End Property
+
+    Public Function TryClick(f As Form, buttonName As String) As Boolean
+        Dim b = f.Controls.Find(buttonName, True).OfType(Of Button).FirstOrDefault
+        If b Is Nothing Then Return False
+        b.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Clears the recorded messages and the answers not used.</summary>
+    Public Sub Reset()
+        Messages.Clear()
+        SyncLock answers
+            answers.Clear()
+        End SyncLock
+    End Sub
+
+    ''' <summary>Raises a protected event method of a control (OnMouseDown, OnDragDrop, ...).</summary>
+    Public Sub Raise(control As Control, method As String, args As EventArgs)
+        control.GetType.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType}, Nothing).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>A point of the tree where CalcHitInfo finds the node in the column, with the hit type asked for.</summary>
+    Public Function PointOf(tree As DevExpress.XtraTreeList.TreeList, node As DevExpress.XtraTreeList.Nodes.TreeListNode, column As Integer,
+                            Optional hit As DevExpress.XtraTreeList.HitInfoType = DevExpress.XtraTreeList.HitInfoType.Cell) As Point
+        For y = 0 To tree.ClientSize.Height - 1 Step 2
+            For x = 0 To tree.ClientSize.Width - 1 Step 2
+                Dim info = tree.CalcHitInfo(New Point(x, y))
+                If info.Node Is node AndAlso info.HitInfoType = hit AndAlso info.Column IsNot Nothing AndAlso info.Column.AbsoluteIndex = column Then Return New Point(x, y)
+            Next
+        Next
+        Throw New InvalidOperationException("The node is not on the screen.")
+    End Function
+
+    ''' <summary>A click of the mouse on a tree, as the user gives it.</summary>
+    Public Sub Click(tree As DevExpress.XtraTreeList.TreeList, p As Point, Optional button As MouseButtons = MouseButtons.Left)
+        Raise(tree, "OnMouseDown", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+        Raise(tree, "OnMouseUp", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+    End Sub
+
+    ''' <summary>A fresh folder for a test's files.</summary>
+    Public Function NewFolder(name As String) As String
+        Dim d = Path.Combine(Path.GetTempPath, "todot-tests", name)
+        If Directory.Exists(d) Then Directory.Delete(d, True)
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+End Module
