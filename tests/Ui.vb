@@ -74,10 +74,12 @@ Public Module Ui
                    If path Is Nothing Then Return Close(f, DialogResult.Cancel)
                    If TypeOf dialog Is FolderBrowserDialog Then
                        Field(dialog, "selectedPath").SetValue(dialog, path)
-                   Else
-                       Field(dialog, "fileNames").SetValue(dialog, path.Split("|"c))
+                       Return Close(f, DialogResult.OK)
                    End If
-                   Return Close(f, DialogResult.OK)
+                   Dim names = path.Split("|"c)
+                   CType(Field(dialog, "fileNameComboBox").GetValue(dialog), ComboBox).Text = If(names.Length = 1, path, String.Join(" ", names.Select(Function(n) ChrW(34) & n & ChrW(34))))
+                   CType(Field(dialog, "openSaveButton").GetValue(dialog), Button).PerformClick()
+                   Return True
                End Function)
     End Sub
 
@@ -128,7 +130,17 @@ Public Module Ui
             End If
         Next
         seen.RemoveAll(Function(f) Not f.Visible)
+        ' A dialog that stays open, unanswered, for ten seconds is cancelled, so no test can hang.
+        For Each f In seen.ToList()
+            If Not waiting.ContainsKey(f) Then waiting(f) = 0
+            waiting(f) += 1
+            If waiting(f) > 100 Then Close(f, DialogResult.Cancel) : f.Close()
+        Next
+        For Each f In waiting.Keys.ToList()
+            If Not seen.Contains(f) Then waiting.Remove(f)
+        Next
     End Sub
+    Private ReadOnly waiting As New Dictionary(Of Form, Integer)
 
     ''' <summary>The program's main form, started once as the program starts it: the trial dialog is answered with Try.</summary>
     Public ReadOnly Property Main As ToDoT.Form1
@@ -143,6 +155,12 @@ Public Module Ui
             Return mainForm
         End Get
     End Property
+
+    ''' <summary>A click on a link of the main window's navigation bar.</summary>
+    Public Sub Navigate(item As DevExpress.XtraNavBar.NavBarItem)
+        Dim bar = CType(Member(Main, "navBarControl"), Control)
+        bar.Controls.OfType(Of Button).First(Function(b) b.Text = item.Caption).PerformClick()
+    End Sub
 
     Public Function TryClick(f As Form, buttonName As String) As Boolean
         Dim b = f.Controls.Find(buttonName, True).OfType(Of Button).FirstOrDefault

@@ -181,7 +181,7 @@ Namespace DevExpress.XtraLayout
             If t.Header Is Nothing Then
                 Dim area = Rectangle.Empty
                 For Each page In t.TabPages
-                    area = Bounds(page, area)
+                    area = AreaOf(page, area)
                 Next
                 t.Header = New FlowLayoutPanel With {.Location = New Point(Math.Max(area.Left - 4, 0), Math.Max(area.Top - 28, 0)), .Size = New Size(Math.Max(area.Width, 120), 24)}
                 For i = 0 To t.TabPages.Count - 1
@@ -200,7 +200,7 @@ Namespace DevExpress.XtraLayout
             t.Header.Visible = visible
         End Sub
 
-        Private Shared Function Bounds(item As BaseLayoutItem, area As Rectangle) As Rectangle
+        Private Shared Function AreaOf(item As BaseLayoutItem, area As Rectangle) As Rectangle
             Dim ci = TryCast(item, LayoutControlItem)
             If ci IsNot Nothing AndAlso ci.Control IsNot Nothing Then
                 Dim r = ci.Control.Bounds
@@ -210,13 +210,13 @@ Namespace DevExpress.XtraLayout
             Dim g = TryCast(item, LayoutControlGroup)
             If g IsNot Nothing Then
                 For Each child In g.Items
-                    area = Bounds(child, area)
+                    area = AreaOf(child, area)
                 Next
             End If
             Dim t = TryCast(item, TabbedControlGroup)
             If t IsNot Nothing Then
                 For Each page In t.TabPages
-                    area = Bounds(page, area)
+                    area = AreaOf(page, area)
                 Next
             End If
             Return area

@@ -125,7 +125,7 @@ Namespace DevExpress.XtraTreeList
         Private Const Indent As Integer = 16
         Private nextId As Integer
         Private unboundLoads As Integer
-        Private focused As TreeListNode
+        Private focusedNodeValue As TreeListNode
         Private dragStart As Point
         Private dragNode As TreeListNode
 
@@ -158,11 +158,11 @@ Namespace DevExpress.XtraTreeList
 
         Public Property FocusedNode As TreeListNode
             Get
-                Return focused
+                Return focusedNodeValue
             End Get
             Set(value As TreeListNode)
-                If value Is focused Then Return
-                focused = value
+                If value Is focusedNodeValue Then Return
+                focusedNodeValue = value
                 Invalidate()
                 RaiseEvent FocusedNodeChanged(Me, EventArgs.Empty)
             End Set
@@ -215,7 +215,7 @@ Namespace DevExpress.XtraTreeList
 
         Friend Sub Cleared()
             nextId = 0
-            focused = Nothing
+            focusedNodeValue = Nothing
             Changed()
         End Sub
 
@@ -223,7 +223,7 @@ Namespace DevExpress.XtraTreeList
             If node Is Nothing Then Return
             Dim owner = If(node.ParentNode Is Nothing, Nodes, node.ParentNode.Nodes)
             owner.RemoveNode(node)
-            If focused IsNot Nothing AndAlso (focused Is node OrElse IsInside(focused, node)) Then focused = Nothing
+            If focusedNodeValue IsNot Nothing AndAlso (focusedNodeValue Is node OrElse IsInside(focusedNodeValue, node)) Then focusedNodeValue = Nothing
             RaiseNodeChanged(node)
         End Sub
 
@@ -391,10 +391,10 @@ Namespace DevExpress.XtraTreeList
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             MyBase.OnKeyDown(e)
-            If focused Is Nothing Then Return
-            If e.KeyCode = Keys.Space AndAlso OptionsView.ShowCheckBoxes Then UserToggleCheck(focused)
-            If e.KeyCode = Keys.Right Then focused.Expanded = True
-            If e.KeyCode = Keys.Left Then focused.Expanded = False
+            If focusedNodeValue Is Nothing Then Return
+            If e.KeyCode = Keys.Space AndAlso OptionsView.ShowCheckBoxes Then UserToggleCheck(focusedNodeValue)
+            If e.KeyCode = Keys.Right Then focusedNodeValue.Expanded = True
+            If e.KeyCode = Keys.Left Then focusedNodeValue.Expanded = False
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
@@ -408,8 +408,8 @@ Namespace DevExpress.XtraTreeList
                 Dim node = rows(i)
                 Dim top = HeaderHeight + i * RowHeight + dy
                 If top + RowHeight < HeaderHeight OrElse top > ClientSize.Height Then Continue For
-                If node Is focused Then g.FillRectangle(SystemBrushes.Highlight, 0, top, ClientSize.Width, RowHeight)
-                Dim fore = If(node Is focused, SystemBrushes.HighlightText, SystemBrushes.WindowText)
+                If node Is focusedNodeValue Then g.FillRectangle(SystemBrushes.Highlight, 0, top, ClientSize.Width, RowHeight)
+                Dim fore = If(node Is focusedNodeValue, SystemBrushes.HighlightText, SystemBrushes.WindowText)
                 Dim left = dx
                 For ci = 0 To cols.Count - 1
                     Dim col = cols(ci)
@@ -437,7 +437,7 @@ Namespace DevExpress.XtraTreeList
                         Dim w = If(img.Height = 0, 0, img.Width * h \ img.Height)
                         g.DrawImage(img, cell.Left + (cell.Width - w) \ 2, top + 1, w, h)
                     ElseIf value IsNot Nothing Then
-                        TextRenderer.DrawText(g, value.ToString, Font, cell, If(node Is focused, SystemColors.HighlightText, SystemColors.WindowText),
+                        TextRenderer.DrawText(g, value.ToString, Font, cell, If(node Is focusedNodeValue, SystemColors.HighlightText, SystemColors.WindowText),
                                               TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
                     End If
                     left += col.Width

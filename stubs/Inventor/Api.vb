@@ -183,6 +183,8 @@ Namespace Inventor
         Default Public ReadOnly Property Item(propertyName As String) As [Property]
             Get
                 Dim e = Entries().FirstOrDefault(Function(p) String.Equals(p(1), propertyName, StringComparison.OrdinalIgnoreCase))
+                ' The design tracking set holds every standard property; one the file leaves out is empty.
+                If e Is Nothing AndAlso Name = "Design Tracking Properties" Then e = Add("", propertyName).Entry
                 If e Is Nothing Then Throw New COMException("Property not found: " & propertyName, &H80004005)
                 Return New [Property](e, Entries().ToList().IndexOf(e) + 2)
             End Get
@@ -198,7 +200,7 @@ Namespace Inventor
     End Class
 
     Public Class [Property]
-        Private ReadOnly entry As String()
+        Friend ReadOnly Entry As String()
         Friend Sub New(entry As String(), id As Integer)
             Me.entry = entry
             PropId = id
