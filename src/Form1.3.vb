@@ -96,8 +96,6 @@ Partial Public Class Form1
             .MyActiveLock = MyActiveLock
 
 
-            .strKeyStorePath = strKeyStorePath
-
             'Specify activelock options
             With MyActiveLock
 
@@ -158,6 +156,7 @@ Partial Public Class Form1
                 ' "\App1.0\App1.0.lic".
                 strKeyStorePath = strSpecialFolderPath & "\" & .SoftwareName & .SoftwareVersion & "\" & .SoftwareName & .SoftwareVersion & ".lic"
                 .KeyStorePath = strKeyStorePath
+                licModule.strKeyStorePath = strKeyStorePath
 
                 ActiveLockEventSink = MyActiveLock.EventNotifier
 

@@ -424,7 +424,11 @@ Public Class GestioneDisegni
         gridView1.Columns("File DXF").ColumnEdit = buttonDXF
 
         gridControl.ForceInitialize()
-        If File.Exists(fileNameDc) Then
+        If ultimoFoglio = "sp" Then
+            If File.Exists(fileNameSp) Then
+                gridControl.MainView.RestoreLayoutFromXml(fileNameSp)
+            End If
+        ElseIf File.Exists(fileNameDc) Then
             gridControl.MainView.RestoreLayoutFromXml(fileNameDc)
         End If
         ' Selects the first row so the selection commands have a target right after loading.

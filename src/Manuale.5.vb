@@ -170,6 +170,8 @@ Partial Public Class Manuale
         If subFolderNoExcel = "" Then subFolderNoExcel = "Creata_In_Automatico"
         Dim destFolder As String = Path.Combine(My.Computer.FileSystem.GetParentPath(fullFileExcel), subFolderNoExcel)
         My.Computer.FileSystem.CreateDirectory(destFolder)
+        ' The structure file is written from the structure tree the user built.
+        EsportaStrutturaManuale()
         Dim ff As String = Path.Combine(Path.GetTempPath, "testinventor.txt")
 
         My.Computer.FileSystem.CopyFile(ff, Path.Combine(destFolder, "struttura_Manuale.txt"), True)
@@ -300,9 +302,9 @@ Partial Public Class Manuale
                             objCurrentCell = CurrentRow.Item(c)
                             If .PartsListColumns.Item(c).Title.ToUpper = "ELEMENTO" Then
                                 elemento = objCurrentCell.Value
-                            ElseIf .PartsListColumns.Item(c).Title.ToUpper = "QTA" Then
+                            ElseIf .PartsListColumns.Item(c).Title.ToUpper = "QTA" Or .PartsListColumns.Item(c).Title.ToUpper = "QTÀ" Then
                                 quantita = objCurrentCell.Value
-                            ElseIf .PartsListColumns.Item(c).Title.ToUpper = "PARTE" Then
+                            ElseIf .PartsListColumns.Item(c).Title.ToUpper = "PARTE" Or .PartsListColumns.Item(c).Title.ToUpper = "NUMERO PARTE" Then
                                 codCliente = objCurrentCell.Value
                             ElseIf .PartsListColumns.Item(c).Title.ToUpper = "DESCRIZIONE" Then
                                 descrizione = objCurrentCell.Value

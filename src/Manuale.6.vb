@@ -249,7 +249,7 @@ Partial Public Class Manuale
 
             ElseIf UCase(nomeNuovoFoglio) = "COP MODULO" Then
                 nuovoFoglioBianco()
-                nuovoFoglioPm("Cop PM " & iamUId, nomeSheetModulo, iamUId)
+                nuovoFoglioPm("Cop Modulo " & iamUId, nomeSheetModulo, iamUId)
             End If
         End If
 
@@ -450,8 +450,8 @@ Partial Public Class Manuale
                     yImm = yImm + yBase
                 End If
 
-                L = L * "2,5"
-                immH = immH * "2,5"
+                L = L * 2.5
+                immH = immH * 2.5
 
                 If rapporto < 1 Then
                     scala = rapporto

@@ -241,8 +241,8 @@ Partial Public Class Manuale
         Dim bCopMod As Boolean
         Dim field() As String
         Dim path_dati As String
-        Dim CopModuli As New Hashtable
-        Dim moduli As New Hashtable
+        Dim CopModuli As Hashtable = listaCopModulo
+        Dim moduli As Hashtable = listaModulo
         path_dati = IO.Path.Combine(IO.Path.GetTempPath(), "testinventor.txt")
         bCopMod = False
         Dim nomeFoglio As String = Nothing
