@@ -42,6 +42,26 @@ Public Module Cad
         Return IO.Path.Combine(folder, "machine.iam")
     End Function
 
+    ''' <summary>An .xlsx workbook with the sheets given, in order, each with its rows (cells split on ";").</summary>
+    Public Sub Workbook(path As String, ParamArray sheets As KeyValuePair(Of String, String())())
+        Using book As New ClosedXML.Excel.XLWorkbook()
+            For Each page In sheets
+                Dim ws = book.AddWorksheet(page.Key)
+                For r = 0 To page.Value.Length - 1
+                    Dim cells = page.Value(r).Split(";"c)
+                    For c = 0 To cells.Length - 1
+                        ws.Cell(r + 1, c + 1).Value = cells(c)
+                    Next
+                Next
+            Next
+            book.SaveAs(path)
+        End Using
+    End Sub
+
+    Public Function Sheet(name As String, ParamArray rows As String()) As KeyValuePair(Of String, String())
+        Return New KeyValuePair(Of String, String())(name, rows)
+    End Function
+
     ''' <summary>A private member of an object of the program (a field, or a property).</summary>
     Public Function Member(o As Object, name As String) As Object
         Dim t = o.GetType

@@ -74,9 +74,8 @@ Namespace Microsoft.Office.Interop.Excel
                 Book.AddWorksheet("Foglio1")
             Else
                 path = IO.Path.GetFullPath(fileName)
-                Using s = File.OpenRead(path)
-                    Book = New XLWorkbook(s)
-                End Using
+                ' ClosedXML reads the workbook it loaded again when it saves, so it keeps a copy in memory.
+                Book = New XLWorkbook(New MemoryStream(File.ReadAllBytes(path)))
             End If
             Active = Book.Worksheets.First
             AddHandler System.Windows.Forms.Application.Idle, AddressOf SaveIfChanged
@@ -178,7 +177,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>Copies the sheet inside its workbook, before or after a sheet, as "name (2)", and activates the copy.</summary>
         Public Sub Copy(Optional before As Object = Nothing, Optional after As Object = Nothing)
             Dim target = If(after, before)
-            If target Is Nothing Then Throw New COMException("Copy needs Before or After.")
+            If target Is Nothing Then Throw New COMException("Copy method of Worksheet class failed", &H800A03EC)
             Dim pos = DirectCast(target, Worksheet).Sheet.Position + If(after IsNot Nothing, 1, 0)
             Dim n = 2
             While Wb.Book.Worksheets.Contains(Sheet.Name & " (" & n & ")")

@@ -384,8 +384,16 @@ Namespace Inventor
             Me.sheet = sheet
             Me.data = data
         End Sub
-        Public ReadOnly Property PartsListRows As New OneBased(Of PartsListRow)(data.Rows.Select(Function(r) New PartsListRow(r)).ToList())
-        Public ReadOnly Property PartsListColumns As New OneBased(Of PartsListColumn)(data.Titles.Select(Function(t) New PartsListColumn(t)).ToList())
+        Public ReadOnly Property PartsListRows As OneBased(Of PartsListRow)
+            Get
+                Return New OneBased(Of PartsListRow)(data.Rows.Select(Function(r) New PartsListRow(r)).ToList())
+            End Get
+        End Property
+        Public ReadOnly Property PartsListColumns As OneBased(Of PartsListColumn)
+            Get
+                Return New OneBased(Of PartsListColumn)(data.Titles.Select(Function(t) New PartsListColumn(t)).ToList())
+            End Get
+        End Property
         Public Sub Delete()
             sheet.PartsLists.Remove(data)
         End Sub
