@@ -54,7 +54,9 @@ Public Module Cad
                     Next
                 Next
             Next
-            book.SaveAs(path)
+            Using s = File.Create(path)
+                book.SaveAs(s)
+            End Using
         End Using
     End Sub
 

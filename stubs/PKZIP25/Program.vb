@@ -18,7 +18,7 @@ Module Program
             Console.Error.WriteLine("no such folder: " & folder)
             Return 2
         End If
-        Using zip = ZipFile.Open(zipPath, If(File.Exists(zipPath), ZipArchiveMode.Update, ZipArchiveMode.Create))
+        Using zip = ZipFile.Open(zipPath, ZipArchiveMode.Update)
             For Each f In Directory.GetFiles(folder, pattern)
                 If Path.GetFullPath(f) = Path.GetFullPath(zipPath) Then Continue For
                 Dim old = zip.GetEntry(Path.GetFileName(f))

@@ -1,0 +1,159 @@
+Imports System.IO.Compression
+
+''' <summary>The order view's jobs (D1-D6), through the ribbon, the grid and the program's dialogs.</summary>
+Public Class DrawingsTests
+    Private ReadOnly f As ToDoT.Form1 = Ui.Main
+    Private ReadOnly view As ToDoT.GestioneDisegni
+    Private folder As String
+
+    Public Sub New()
+        Ui.Reset()
+        File.Delete(Path.Combine(Path.GetTempPath, "lastSheet.txt"))
+        For Each sheetName In {"dc", "sp"}
+            If Directory.Exists(Path.Combine(Path.GetTempPath, sheetName)) Then Directory.Delete(Path.Combine(Path.GetTempPath, sheetName), True)
+        Next
+        view = Ui.Run(Function()
+                          Ui.Navigate(f.outboxItem)
+                          Return CType(Member(f, "gestDis"), ToDoT.GestioneDisegni)
+                      End Function)
+    End Sub
+
+    ''' <summary>An order workbook with drawings of 5,000,000 and 4,000,000 bytes, a missing one, and a row without an order number.</summary>
+    Private Function Order(name As String) As String
+        folder = NewFolder(name)
+        File.WriteAllBytes(Path.Combine(folder, "a.pdf"), New Byte(4999999) {})
+        File.WriteAllBytes(Path.Combine(folder, "b.pdf"), New Byte(3999999) {})
+        File.WriteAllText(Path.Combine(folder, "a.dxf"), "dxf")
+        Dim xls = Path.Combine(folder, "RDA.xls")
+        Workbook(xls, Sheet("Foglio DC", "NUMORD;Riga;FORNIT.;File PDF;File DXF;Note;Note;;Dopo",
+                            "7;1;ACME;" & Path.Combine(folder, "a.pdf") & ";" & Path.Combine(folder, "a.dxf") & ";n;m",
+                            "7;2;ACME;" & Path.Combine(folder, "b.pdf") & ";;n;m",
+                            "7;3;ACME;" & Path.Combine(folder, "lost.pdf") & ";;n;m",
+                            ";4;ACME;;;n;m"),
+                 Sheet("sp", "NUMORD;Riga;File PDF;File DXF;Peso", "8;1;;;10"))
+        Return xls
+    End Function
+
+    Private Sub Open(xls As String)
+        Ui.ExpectPath(xls)
+        Ui.Run(Sub() f.iOpenXls.PerformClick())
+    End Sub
+
+    Private ReadOnly Property Grid As DataGridView
+        Get
+            Return CType(Member(Member(view, "gridControl"), "Grid"), DataGridView)
+        End Get
+    End Property
+
+    Private Function Table() As DataTable
+        Return CType(CType(Member(view, "gridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+    End Function
+
+    Private Sub SelectRows(ParamArray rows As Integer())
+        Grid.ClearSelection()
+        For Each r In rows
+            Grid.Rows(r).Selected = True
+        Next
+    End Sub
+
+    Private Sub ChooseSheet(name As String)
+        CType(Member(f.BarEditItem1, "combo"), ComboBox).SelectedItem = name
+    End Sub
+
+    <Fact>
+    Public Sub OpenOrderShowsTheSheetWithItsEditableColumns()
+        Open(Order("d1"))
+        Ui.Run(Sub()
+                   Dim t = Table()
+                   Assert.Equal({"NUMORD", "Riga", "FORNIT.", "File PDF", "File DXF", "Note", "Note_1"}, t.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+                   Assert.Equal({"1", "2", "3"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Riga"))))
+                   Dim editable = Grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) Not c.ReadOnly).Select(Function(c) c.HeaderText)
+                   Assert.Equal({"FORNIT.", "File PDF", "File DXF"}, editable)
+                   Assert.Equal({0}, CType(Member(view, "gridView1"), DevExpress.XtraGrid.Views.Grid.GridView).GetSelectedRows())
+                   Assert.Equal("dc", f.BarEditItem1.EditValue)
+                   Assert.True(f.iOpenPdf.Enabled AndAlso f.iPrint.Enabled AndAlso f.iMail.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SheetsKeepTheirOwnLayoutAcrossSwitchesAndRestarts()
+        Dim xls = Order("d2")
+        Open(xls)
+        Ui.Run(Sub()
+                   Grid.Columns("Note").Width = 123
+                   ChooseSheet("sp")
+                   Assert.Equal({"NUMORD", "Riga", "File PDF", "File DXF", "Peso"}, Table().Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+                   Assert.Equal("sp", f.BarEditItem1.EditValue)
+                   Grid.Columns("Peso").Width = 77
+                   ChooseSheet("dc")
+                   Assert.Equal(123, Grid.Columns("Note").Width)
+                   ChooseSheet("sp")
+                   Assert.Equal(77, Grid.Columns("Peso").Width)
+                   view.SalvaLayout()
+               End Sub)
+        Open(xls)
+        Ui.Run(Sub()
+                   Assert.Equal("sp", f.BarEditItem1.EditValue)
+                   Assert.Equal("8", Table().Rows(0)("NUMORD"))
+                   Assert.Equal(77, Grid.Columns("Peso").Width)
+               End Sub)
+    End Sub
+
+    ''' <summary>A click on the button at the right of a cell of the first row.</summary>
+    Private Sub ClickButton(column As String)
+        Dim c = Grid.Columns(column)
+        Raise(Grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(c.Index, 0, c.Width - 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub CellButtonsPickThePdfAndAddDxfFiles()
+        Open(Order("d3"))
+        Dim other = Path.Combine(folder, "c.pdf")
+        File.WriteAllText(other, "pdf")
+        File.WriteAllText(Path.Combine(folder, "b.dxf"), "dxf")
+        Ui.ExpectPath(other)
+        Ui.Run(Sub() ClickButton("File PDF"))
+        Ui.ExpectPath(Path.Combine(folder, "b.dxf"))
+        Ui.Run(Sub() ClickButton("File DXF"))
+        Ui.ExpectPath(Nothing)
+        Ui.Run(Sub() ClickButton("File PDF"))
+        Ui.Run(Sub()
+                   Dim row = Table().Rows(0)
+                   Assert.Equal(other, row("File PDF"))
+                   Assert.Equal(Path.Combine(folder, "a.dxf") & ";" & Path.Combine(folder, "b.dxf"), row("File DXF"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenAndPrintReportOrSkipMissingPdfs()
+        Open(Order("d4"))
+        Ui.Run(Sub()
+                   SelectRows(2)
+                   f.iOpenPdf.PerformClick()
+                   f.iPrint.PerformClick()
+               End Sub)
+        Assert.Equal({"Impossibile trovare il file " & vbCrLf & vbCrLf & Path.Combine(folder, "lost.pdf")}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub MailSplitsTheDrawingsIntoZipsOfAtMostEightMillionBytes()
+        Open(Order("d6"))
+        Dim dest = Path.Combine(folder, "lotto")
+        Directory.CreateDirectory(dest)
+        Ui.Run(Sub() SelectRows(0, 1, 2))
+        Ui.ExpectPath(dest)
+        Ui.Run(Sub() f.iMail.PerformClick())
+        Assert.Equal({"File " & Path.Combine(folder, "lost.pdf") & " non trovato"}, Ui.Messages)
+        Assert.Equal({"a.dxf", "a.pdf"}, Directory.GetFiles(dest).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+        Assert.Equal({"b.pdf"}, Directory.GetFiles(dest & "_1").Select(Function(p) Path.GetFileName(p)))
+        Using zip = ZipFile.OpenRead(dest & "_1.zip")
+            Assert.Equal({"b.pdf"}, zip.Entries.Select(Function(e) e.Name))
+        End Using
+        Ui.Run(Sub()
+                   Dim drafts = Application.OpenForms.Cast(Of Form).Where(Function(d) d.Name = "OutlookDraft").ToList()
+                   Dim attached = drafts.Select(Function(d) d.Controls.OfType(Of ListBox).Single.Items(0).ToString).ToList()
+                   drafts.ForEach(Sub(d) d.Close())
+                   Assert.Equal({dest & ".zip", dest & "_1.zip"}, attached)
+               End Sub)
+    End Sub
+End Class
