@@ -15,6 +15,8 @@ Public Module Ui
     ''' <summary>The texts of the message boxes shown, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
     Private mainForm As ToDoT.Form1
+    ''' <summary>The main window's title as the program started.</summary>
+    Public StartTitle As String
 
     Private Sub Start()
         If uiThread IsNot Nothing Then Return
@@ -150,6 +152,7 @@ Public Module Ui
                         Expect(Function(f) TryClick(f, "cmdTry"))
                         mainForm = ToDoT.My.MyProject.Forms.Form1
                         mainForm.Show()
+                        StartTitle = mainForm.Text
                     End Sub)
             End If
             Return mainForm

@@ -1,8 +1,8 @@
 ' Stand-in for the ActiveLock 3.6 licensing library (not the real library). It makes no key and
 ' accepts none: the program runs as an unregistered copy on its trial, as a new user's copy would.
 ' The trial is recorded, at its first run, in a file beside the key store; once its days have
-' passed, or after KillTrial, Acquire refuses. Turning the clock back or setting a longer trial
-' does not lengthen it.
+' passed, or after KillTrial, Acquire refuses. Turning the clock back, setting a longer trial or
+' ResetTrial (which only takes back KillTrial) does not lengthen it.
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Text
@@ -127,8 +127,11 @@ Namespace ActiveLock3_6NET
             Throw New ApplicationException("Invalid liberation key.")
         End Sub
 
+        ''' <summary>Takes back KillTrial: the trial goes on from its first day, never longer, and no new trial starts.</summary>
         Public Sub ResetTrial() Implements _IActiveLock.ResetTrial
-            If File.Exists(TrialFile) Then File.Delete(TrialFile)
+            If Not File.Exists(TrialFile) Then Return
+            Dim f = File.ReadAllLines(TrialFile)
+            WriteRecord(DateTime.Parse(f(0), Globalization.CultureInfo.InvariantCulture), DateTime.Parse(f(1), Globalization.CultureInfo.InvariantCulture), CInt(f(2)), False)
         End Sub
 
         Public Sub KillTrial() Implements _IActiveLock.KillTrial
