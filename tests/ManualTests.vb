@@ -228,6 +228,7 @@ Public Class ManualTests
                         Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
                         Assert.Equal({"2", "P-003", "Screw", "4"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(7, c).GetString()))
                         Assert.InRange(content.Pictures.Single.Width, 100, 1000)
+                        Assert.Equal(ClosedXML.Excel.XLBorderStyleValues.Thin, content.Cell(7, 13).Style.Border.RightBorder)
                         Exit Do
                     End If
                 End Using
