@@ -287,24 +287,10 @@ Namespace Inventor
     End Class
 
     Public Class ComponentDefinitionsEnumerator
-        Implements IEnumerable
-        Private ReadOnly list As List(Of ComponentDefinition)
+        Inherits OneBased(Of ComponentDefinition)
         Friend Sub New(list As List(Of ComponentDefinition))
-            Me.list = list
+            MyBase.New(list)
         End Sub
-        Default Public ReadOnly Property Item(index As Integer) As ComponentDefinition
-            Get
-                Return list(index - 1)
-            End Get
-        End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return list.Count
-            End Get
-        End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return list.GetEnumerator()
-        End Function
     End Class
 
     Public Class BOM
@@ -344,24 +330,10 @@ Namespace Inventor
     End Class
 
     Public Class BOMRowsEnumerator
-        Implements IEnumerable
-        Private ReadOnly list As List(Of BOMRow)
+        Inherits OneBased(Of BOMRow)
         Friend Sub New(list As List(Of BOMRow))
-            Me.list = list
+            MyBase.New(list)
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return list.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(index As Integer) As BOMRow
-            Get
-                Return list(index - 1)
-            End Get
-        End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return list.GetEnumerator()
-        End Function
     End Class
 
     Public Class BOMRow
@@ -389,24 +361,10 @@ Namespace Inventor
     End Class
 
     Public Class ComponentOccurrences
-        Implements IEnumerable
-        Private ReadOnly list As List(Of ComponentOccurrence)
+        Inherits OneBased(Of ComponentOccurrence)
         Friend Sub New(data As DocumentFile)
-            list = data.BomRows.Select(Function(r) New ComponentOccurrence(data.Resolve(r(0)))).ToList()
+            MyBase.New(data.BomRows.Select(Function(r) New ComponentOccurrence(data.Resolve(r(0)))).ToList())
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return list.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(index As Integer) As ComponentOccurrence
-            Get
-                Return list(index - 1)
-            End Get
-        End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return list.GetEnumerator()
-        End Function
     End Class
 
     Public Class ComponentOccurrence
