@@ -214,15 +214,22 @@ Public Class ManualTests
     Public Sub GenerateManualFillsTheWorkbookCopy()
         Dim folder = Load("m10")
         Build()
-        Ui.Run(Sub() f.iCreateManual.PerformClick())
+        Ui.Run(Sub()
+                   Drop(view.CopTree.Nodes(0).Nodes(3), Nothing)
+                   Drop(view.InvTree.Nodes(0).Nodes(1), view.TreeList2.Nodes(1))
+                   f.iCreateManual.PerformClick()
+               End Sub)
         Dim copy = Path.Combine(folder, "Manuale_ID_progetto.xls")
         Dim deadline = Now.AddSeconds(10)
         Do
             Ui.Run(Sub() Application.DoEvents())
             Try
                 Using s = File.OpenRead(copy), book As New ClosedXML.Excel.XLWorkbook(s)
-                    If book.Worksheets.Contains("sub.iam") Then
-                        Assert.Equal({"Cop Macchina ID_progetto", "sub.iam", "contenuto", "cop macchina", "cop PM", "cop modulo"}, book.Worksheets.Select(Function(w) w.Name))
+                    If book.Worksheets.Contains("sub.iam_1") Then
+                        Dim names = book.Worksheets.Select(Function(w) w.Name).ToList()
+                        Assert.Equal({"Cop Macchina ID_progetto", "sub.iam"}, names.Take(2))
+                        Assert.Equal({"Cop Modulo sub.iam", "sub.iam_1"}, names.SkipWhile(Function(n) n <> "Cop Modulo sub.iam").Take(2))
+                        Assert.Equal({"contenuto", "cop macchina", "cop PM", "cop modulo"}, names.Skip(names.Count - 4))
                         Dim content = book.Worksheet("sub.iam")
                         Assert.Equal("sub.iam", content.Cell("F54").GetString())
                         Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
