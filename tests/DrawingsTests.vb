@@ -90,22 +90,12 @@ Public Class DrawingsTests
                    ChooseSheet("sp")
                    Assert.Equal(77, Grid.Columns("Peso").Width)
                End Sub)
-        CloseProgram()
+        Ui.ExitKeepingOpen()
         Open(xls)
         Ui.Run(Sub()
                    Assert.Equal("sp", f.BarEditItem1.EditValue)
                    Assert.Equal("8", Table().Rows(0)("NUMORD"))
                    Assert.Equal(77, Grid.Columns("Peso").Width)
-               End Sub)
-    End Sub
-
-    ''' <summary>Closes the main window as Exit does, and takes the closing back once the program has handled it.</summary>
-    Private Sub CloseProgram()
-        Dim keepOpen As FormClosingEventHandler = Sub(s, e) e.Cancel = True
-        Ui.Run(Sub()
-                   AddHandler f.FormClosing, keepOpen
-                   f.iExit.PerformClick()
-                   RemoveHandler f.FormClosing, keepOpen
                End Sub)
     End Sub
 

@@ -134,16 +134,6 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ExitClosesTheWindow()
-        Dim closing As Boolean
-        Dim cancel As FormClosingEventHandler = Sub(s, e)
-                                                    closing = True
-                                                    e.Cancel = True
-                                                End Sub
-        Ui.Run(Sub()
-                   AddHandler f.FormClosing, cancel
-                   f.iExit.PerformClick()
-                   RemoveHandler f.FormClosing, cancel
-               End Sub)
-        Assert.True(closing)
+        Assert.True(Ui.ExitKeepingOpen())
     End Sub
 End Class

@@ -197,6 +197,21 @@ Public Module Ui
         Throw New InvalidOperationException("The node is not on the screen.")
     End Function
 
+    ''' <summary>Presses Exit, and takes the closing back once the program has handled it; True when the window was asked to close.</summary>
+    Public Function ExitKeepingOpen() As Boolean
+        Dim closing As Boolean
+        Dim keepOpen As FormClosingEventHandler = Sub(s, e)
+                                                      closing = True
+                                                      e.Cancel = True
+                                                  End Sub
+        Run(Sub()
+                AddHandler Main.FormClosing, keepOpen
+                Main.iExit.PerformClick()
+                RemoveHandler Main.FormClosing, keepOpen
+            End Sub)
+        Return closing
+    End Function
+
     ''' <summary>A click of the mouse on a tree, as the user gives it.</summary>
     Public Sub Click(tree As DevExpress.XtraTreeList.TreeList, p As Point, Optional button As MouseButtons = MouseButtons.Left)
         Raise(tree, "OnMouseDown", New MouseEventArgs(button, 1, p.X, p.Y, 0))
