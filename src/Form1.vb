@@ -645,6 +645,9 @@ Partial Public Class Form1
         If Not impostManuale Is Nothing Then
             impostManuale.Visible = False
         End If
+        If Not licModule Is Nothing Then
+            licModule.Visible = False
+        End If
 
         manualRibbonPageGroup.Visible = False
         gestioneDisegniPageGroup.Visible = True

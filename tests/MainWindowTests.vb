@@ -49,6 +49,9 @@ Public Class MainWindowTests
                    Assert.StartsWith("Free Trial Days Left:", f.licModule.txtRegStatus.Text)
                    Assert.Equal(32, f.licModule.txtChecksum.Text.Length)
                    Assert.NotEmpty(f.licModule.txtSwDisplayName.Text)
+                   Ui.Navigate(f.outboxItem)
+                   Assert.Equal({"gestioneDisegniPageGroup"}, Groups())
+                   Assert.False(f.licModule.Visible)
                    Ui.Navigate(f.draftsItem)
                End Sub)
     End Sub
