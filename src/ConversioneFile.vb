@@ -1487,7 +1487,7 @@ trapError:
             End Try
         Next
         For Each subFile As String In My.Computer.FileSystem.GetDirectories(FolderLocation)
-            If Not subFile.EndsWith("\OldVersions") Then
+            If Not subFile Like "*[\/]OldVersions" Then
                 Try
                     Dim strInvName As String = ""
                     Dim stateIdwImg As Image = icoConv.Images.Item(IndiceImmagine(".empty"))
@@ -1563,7 +1563,7 @@ trapError:
             End If
         Next
         For Each subFile As String In My.Computer.FileSystem.GetDirectories(FolderLocation)
-            If Not subFile.EndsWith("\OldVersions") Then
+            If Not subFile Like "*[\/]OldVersions" Then
                 ' A subfolder that fails partway keeps the nodes added before the failure, and the
                 ' error is dropped.
                 Try
@@ -2114,9 +2114,8 @@ trapError:
     End Sub
     ''' <summary>
     ''' Switching to another load mode while nodes are present asks first. OK clears the nodes and
-    ''' counters; cancel returns okLoad False and changes nothing. Then the drawing and presentation
-    ''' columns are removed and the two folder-mode columns are set. ListaFileCad is not cleared
-    ''' here.
+    ''' counters, and ListaFileCad with them; cancel returns okLoad False and changes nothing. Then
+    ''' the drawing and presentation columns are removed and the two folder-mode columns are set.
     ''' </summary>
     Public Sub SetLoadFromFolder(ByVal clikLoadMode As String, ByRef okLoad As Boolean)
         okLoad = True
@@ -2126,6 +2125,7 @@ trapError:
                 If confirm = MsgBoxResult.Ok Then
                     If InvTree.Columns.Count > 0 Then
                         InvTree.ClearNodes()
+                        ListaFileCad.Clear()
                         loadMode = clikLoadMode
                         totCheckedIdw = 0
                         totIdw = 0

@@ -60,7 +60,7 @@ Public Class ConversionTests
 
         Ui.Reset()
         LoadAssembly(asm)
-        Assert.Equal({"The file is already loaded:"}, Ui.Messages)
+        Assert.Equal({"This file is already loaded."}, Ui.Messages)
 
         Ui.Reset()
         File.WriteAllText(Path.Combine(folder, "broken.iam"), "not a model")
@@ -69,13 +69,15 @@ Public Class ConversionTests
         Ui.Run(Sub() Assert.Single(view.InvTree.Nodes))
     End Sub
 
-    ''' <summary>A folder with drawings, one in a sub-folder.</summary>
+    ''' <summary>A folder with drawings, one in a sub-folder, and an old one in OldVersions.</summary>
     Private Function DrawingsFolder(name As String) As String
         Dim folder = NewFolder(name)
         Machine(folder)
         Directory.CreateDirectory(Path.Combine(folder, "more"))
         Doc(Path.Combine(folder, "more", "plate.ipt"), Description("Plate"))
         Drawing(Path.Combine(folder, "more", "plate.idw"), "plate.ipt", "1;1;P-010;Plate")
+        Directory.CreateDirectory(Path.Combine(folder, "OldVersions"))
+        Drawing(Path.Combine(folder, "OldVersions", "part1.idw"), Path.Combine(folder, "part1.ipt"))
         Return folder
     End Function
 
@@ -97,7 +99,7 @@ Public Class ConversionTests
                    Assert.Equal(3, view.totCheckedIdw)
                End Sub)
         LoadFolder(folder)
-        Assert.Equal({"The folder is already loaded:"}, Ui.Messages)
+        Assert.Equal({"This folder is already loaded."}, Ui.Messages)
     End Sub
 
     <Fact>
@@ -116,6 +118,17 @@ Public Class ConversionTests
                    Assert.Single(view.InvTree.Nodes)
                    Assert.Equal(3, view.totCheckedIdw)
                End Sub)
+
+        ' OK clears the list whole, also when no folder is then chosen: files loaded after are converted, not same-named ones before.
+        Dim before = NewFolder("c2-mode-b"), after = NewFolder("c2-mode-c")
+        Ui.ExpectMessage(DialogResult.OK)
+        LoadAssembly(Machine(before))
+        Ui.ExpectMessage(DialogResult.OK)
+        LoadFolder(Nothing)
+        LoadAssembly(Machine(after))
+        Ui.Run(Sub() f.iIDW_PDF.PerformClick())
+        Assert.True(File.Exists(Path.Combine(after, "part1.pdf")))
+        Assert.False(File.Exists(Path.Combine(before, "part1.pdf")))
     End Sub
 
     <Fact>
@@ -170,6 +183,16 @@ Public Class ConversionTests
         Assert.True(File.Exists(Path.Combine(target, "part1.dwg")))
         Assert.True(File.Exists(Path.Combine(target, "sub.dwg")))
         Assert.False(File.Exists(Path.Combine(folder, "part1.dwg")))
+
+        ' Choosing "Select folder ..." again asks again.
+        Dim another = NewFolder("c4-out2")
+        Ui.ExpectPath(another)
+        Ui.Run(Sub()
+                   Assert.Equal(target, view.ComboBoxEdit1.Text)
+                   view.ComboBoxEdit1.SelectedIndex = 1
+                   f.iIDW_ADWG.PerformClick()
+               End Sub)
+        Assert.True(File.Exists(Path.Combine(another, "part1.dwg")))
     End Sub
 
     <Fact>

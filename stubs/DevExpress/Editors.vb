@@ -118,6 +118,7 @@ Namespace DevExpress.XtraEditors
         Inherits ComboBox
         Public Event Closed(sender As Object, e As ClosedEventArgs)
         Private ReadOnly props As New RepositoryItemComboBox
+        Private quiet As Boolean
         Public Sub New()
             props.OwnerEdit = Me
             props.Items.Target = Items
@@ -136,6 +137,23 @@ Namespace DevExpress.XtraEditors
                 If value IsNot Nothing AndAlso Items.Contains(value) Then SelectedItem = value Else Text = If(value Is Nothing, "", value.ToString)
             End Set
         End Property
+        ''' <summary>A text that is not among the items shows as it is, and no item stays selected.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                If value IsNot Nothing AndAlso SelectedIndex >= 0 AndAlso Not Items.Contains(value) Then
+                    quiet = True
+                    SelectedIndex = -1
+                    quiet = False
+                End If
+                MyBase.Text = value
+            End Set
+        End Property
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            If Not quiet Then MyBase.OnSelectedIndexChanged(e)
+        End Sub
         Protected Overrides Sub OnDropDownClosed(e As EventArgs)
             MyBase.OnDropDownClosed(e)
             RaiseEvent Closed(Me, New ClosedEventArgs)
