@@ -75,6 +75,19 @@ Public Class DrawingsTests
                End Sub)
     End Sub
 
+    ''' <summary>A press of the mouse on the grid, released at another point, as the user gives it.</summary>
+    Private Sub Press(from As Point, [to] As Point)
+        Raise(Grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, from.X, from.Y, 0))
+        Raise(Grid, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, [to].X, [to].Y, 0))
+        Raise(Grid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, [to].X, [to].Y, 0))
+    End Sub
+
+    ''' <summary>A point inside a cell (row -1 is the column header), from its left edge.</summary>
+    Private Function CellPoint(column As String, row As Integer, x As Integer) As Point
+        Dim r = Grid.GetCellDisplayRectangle(Grid.Columns(column).Index, row, False)
+        Return New Point(r.X + x, r.Y + 5)
+    End Function
+
     <Fact>
     Public Sub SheetsKeepTheirOwnLayoutAcrossSwitchesAndRestarts()
         Dim xls = Order("d2")
@@ -85,10 +98,13 @@ Public Class DrawingsTests
                    Assert.Equal({"NUMORD", "Riga", "File PDF", "File DXF", "Peso"}, Table().Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
                    Assert.Equal("sp", f.BarEditItem1.EditValue)
                    Grid.Columns("Peso").Width = 77
+                   Press(CellPoint("Peso", -1, 5), CellPoint("NUMORD", -1, 5))
+                   Assert.Equal(0, Grid.Columns("Peso").DisplayIndex)
                    ChooseSheet("dc")
                    Assert.Equal(123, Grid.Columns("Note").Width)
                    ChooseSheet("sp")
                    Assert.Equal(77, Grid.Columns("Peso").Width)
+                   Assert.Equal(0, Grid.Columns("Peso").DisplayIndex)
                End Sub)
         Ui.ExitKeepingOpen()
         Open(xls)
@@ -96,31 +112,34 @@ Public Class DrawingsTests
                    Assert.Equal("sp", f.BarEditItem1.EditValue)
                    Assert.Equal("8", Table().Rows(0)("NUMORD"))
                    Assert.Equal(77, Grid.Columns("Peso").Width)
+                   Assert.Equal(0, Grid.Columns("Peso").DisplayIndex)
                End Sub)
     End Sub
 
     ''' <summary>A click on the button at the right of a cell of the first row.</summary>
     Private Sub ClickButton(column As String)
-        Dim c = Grid.Columns(column)
-        Raise(Grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(c.Index, 0, c.Width - 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Dim p = CellPoint(column, 0, Grid.Columns(column).Width - 5)
+        Press(p, p)
     End Sub
 
     <Fact>
     Public Sub CellButtonsPickThePdfAndAddDxfFiles()
         Open(Order("d3"))
-        Dim other = Path.Combine(folder, "c.pdf")
-        File.WriteAllText(other, "pdf")
-        File.WriteAllText(Path.Combine(folder, "b.dxf"), "dxf")
-        Ui.ExpectPath(other)
-        Ui.Run(Sub() ClickButton("File PDF"))
-        Ui.ExpectPath(Path.Combine(folder, "b.dxf"))
-        Ui.Run(Sub() ClickButton("File DXF"))
-        Ui.ExpectPath(Nothing)
-        Ui.Run(Sub() ClickButton("File PDF"))
+        Dim files = {"c.pdf", "d.pdf", "b.dxf", "e.dxf"}.Select(Function(n) Path.Combine(folder, n)).ToArray()
+        For Each name In files
+            File.WriteAllText(name, "x")
+        Next
+        ' Picks one after the other on the same cell all land.
+        For Each pick In {"File PDF:0", "File PDF:1", "File DXF:2", "File DXF:3", "File PDF:-1"}
+            Dim parts = pick.Split(":"c)
+            Ui.ExpectPath(If(parts(1) = "-1", Nothing, files(CInt(parts(1)))))
+            Ui.Run(Sub() ClickButton(parts(0)))
+        Next
         Ui.Run(Sub()
+                   Grid.EndEdit()
                    Dim row = Table().Rows(0)
-                   Assert.Equal(other, row("File PDF"))
-                   Assert.Equal(Path.Combine(folder, "a.dxf") & ";" & Path.Combine(folder, "b.dxf"), row("File DXF"))
+                   Assert.Equal(files(1), row("File PDF"))
+                   Assert.Equal(String.Join(";", Path.Combine(folder, "a.dxf"), files(2), files(3)), row("File DXF"))
                End Sub)
     End Sub
 

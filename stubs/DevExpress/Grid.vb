@@ -11,7 +11,7 @@ Namespace DevExpress.XtraGrid
     Public Class GridControl
         Inherits Panel
         Implements ISupportInitialize
-        Friend ReadOnly Grid As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
+        Friend ReadOnly Grid As New ColumnGrid With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False, .RowHeadersWidth = 24}
         Private view As BaseView
         Private source As Object
@@ -79,6 +79,38 @@ Namespace DevExpress.XtraGrid
             If edit Is Nothing OrElse e.X < Grid.Columns(e.ColumnIndex).Width - 20 Then Return
             Grid.CurrentCell = Grid.Rows(e.RowIndex).Cells(e.ColumnIndex)
             edit.RaiseButtonClick(Me)
+        End Sub
+    End Class
+
+    ''' <summary>A grid on which the user drags a column header onto another column to move the column there.</summary>
+    Friend Class ColumnGrid
+        Inherits DataGridView
+        Private pressed As Integer = -1
+        ''' <summary>
+        ''' Shows the columns in this order. Mono numbers the display indexes again after each change and
+        ''' keeps equal ones in column order, so each column in turn is sent past the last one.
+        ''' </summary>
+        Friend Sub ShowInOrder(order As List(Of DataGridViewColumn))
+            For Each c In order
+                c.DisplayIndex = Columns.Count
+            Next
+        End Sub
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Dim hit = HitTest(e.X, e.Y)
+            pressed = If(hit.Type = DataGridViewHitTestType.ColumnHeader, hit.ColumnIndex, -1)
+            MyBase.OnMouseDown(e)
+        End Sub
+        ''' <summary>A header released over its own column sorts by it; over another column, it moves there.</summary>
+        Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            If pressed < 0 OrElse pressed = e.ColumnIndex Then
+                MyBase.OnColumnHeaderMouseClick(e)
+                Return
+            End If
+            Dim moved = Columns(pressed), target = Columns(e.ColumnIndex)
+            Dim order = Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).ToList()
+            order.Remove(moved)
+            order.Insert(order.IndexOf(target) + If(moved.DisplayIndex < target.DisplayIndex, 1, 0), moved)
+            ShowInOrder(order)
         End Sub
     End Class
 End Namespace
@@ -187,15 +219,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub RestoreLayoutFromXml(path As String)
             Dim doc As New Xml.XmlDocument
             doc.Load(path)
+            Dim columns = control.Grid.Columns.Cast(Of DataGridViewColumn).ToList()
+            Dim saved As New Dictionary(Of DataGridViewColumn, Integer)
             For Each e As Xml.XmlElement In doc.SelectNodes("/Layout/Column")
-                For Each c As DataGridViewColumn In control.Grid.Columns
+                For Each c In columns
                     If c.DataPropertyName = e.GetAttribute("name") Then
                         c.Width = CInt(e.GetAttribute("width"))
                         c.Visible = CBool(e.GetAttribute("visible"))
-                        c.DisplayIndex = Math.Min(CInt(e.GetAttribute("index")), control.Grid.Columns.Count - 1)
+                        saved(c) = CInt(e.GetAttribute("index"))
                     End If
                 Next
             Next
+            control.Grid.ShowInOrder(columns.OrderBy(Function(c) If(saved.ContainsKey(c), saved(c), c.DisplayIndex)).ToList())
         End Sub
     End Class
 
@@ -269,7 +304,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If rowHandle >= 0 AndAlso rowHandle < GridControl.Grid.Rows.Count Then GridControl.Grid.Rows(rowHandle).Selected = True
         End Sub
 
-        ''' <summary>The value of the focused cell, read and written.</summary>
+        ''' <summary>The value of the focused cell, read and written; an open editor is closed first, so it can't write its old text back.</summary>
         Public Property EditingValue As Object
             Get
                 Dim cell = GridControl.Grid.CurrentCell
@@ -277,7 +312,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
             Set(value As Object)
                 Dim cell = GridControl.Grid.CurrentCell
-                If cell IsNot Nothing Then cell.Value = value
+                If cell Is Nothing Then Return
+                GridControl.Grid.EndEdit()
+                cell.Value = value
             End Set
         End Property
 
