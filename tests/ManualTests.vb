@@ -1,3 +1,4 @@
+Imports System.IO.Compression
 Imports DevExpress.XtraTreeList
 Imports DevExpress.XtraTreeList.Nodes
 
@@ -20,11 +21,27 @@ Public Class ManualTests
                       End Function)
     End Sub
 
-    ''' <summary>A machine and a template workbook in a new folder, both loaded into the view.</summary>
-    Private Function Load(name As String) As String
+    ''' <summary>
+    ''' A machine and a template workbook in a new folder, both loaded into the view; the template's
+    ''' empty fill written as other tools write it when asked (with no pattern type, valid for Excel).
+    ''' </summary>
+    Private Function Load(name As String, Optional otherTool As Boolean = False) As String
         Dim folder = NewFolder(name)
         Dim template = Path.Combine(folder, "template.xlsx")
         Workbook(template, Sheet("contenuto", "x"), Sheet("cop macchina", "x"), Sheet("cop PM", "x"), Sheet("cop modulo", "x"))
+        If otherTool Then
+            Using zip = ZipFile.Open(template, ZipArchiveMode.Update)
+                Dim styles = zip.GetEntry("xl/styles.xml")
+                Dim xml As String
+                Using r As New StreamReader(styles.Open())
+                    xml = r.ReadToEnd()
+                End Using
+                styles.Delete()
+                Using w As New StreamWriter(zip.CreateEntry("xl/styles.xml").Open())
+                    w.Write(xml.Replace("<x:patternFill patternType=""none"" />", "<x:patternFill />"))
+                End Using
+            End Using
+        End If
         Ui.ExpectPath(Machine(folder))
         Ui.Run(Sub() f.iLoadFileCad.PerformClick())
         Ui.ExpectPath(template)
@@ -100,6 +117,12 @@ Public Class ManualTests
                    Assert.Equal("Bracket", view.TextEdit4.Text)
                    Assert.True(view.TextEdit4.Properties.ReadOnly)
                    Assert.NotNull(view.PictureEdit1.Image)
+                   Dim layout = CType(Member(view, "LayoutControl1"), Control)
+                   layout.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of Button)).Single(Function(b) b.Text = "Details").PerformClick()
+                   For Each edit In {view.TextEdit3, view.TextEdit4}
+                       Assert.Same(layout, edit.Parent)
+                       Assert.Empty(layout.Controls.Cast(Of Control).Where(Function(c) c IsNot edit AndAlso c.Visible AndAlso c.Bounds.IntersectsWith(edit.Bounds)))
+                   Next
 
                    Dim tree = view.TreeList2
                    Click(tree, PointOf(tree, tree.Nodes(0), 0))
@@ -212,7 +235,7 @@ Public Class ManualTests
 
     <Fact>
     Public Sub GenerateManualFillsTheWorkbookCopy()
-        Dim folder = Load("m10")
+        Dim folder = Load("m10", otherTool:=True)
         Build()
         Ui.Run(Sub()
                    Drop(view.CopTree.Nodes(0).Nodes(3), Nothing)
@@ -221,26 +244,30 @@ Public Class ManualTests
                End Sub)
         Dim copy = Path.Combine(folder, "Manuale_ID_progetto.xls")
         Dim deadline = Now.AddSeconds(10)
+        Dim written As Boolean
         Do
-            Ui.Run(Sub() Application.DoEvents())
-            Try
-                Using s = File.OpenRead(copy), book As New ClosedXML.Excel.XLWorkbook(s)
-                    If book.Worksheets.Contains("sub.iam_1") Then
-                        Dim names = book.Worksheets.Select(Function(w) w.Name).ToList()
-                        Assert.Equal({"Cop Macchina ID_progetto", "sub.iam"}, names.Take(2))
-                        Assert.Equal({"Cop Modulo sub.iam", "sub.iam_1"}, names.SkipWhile(Function(n) n <> "Cop Modulo sub.iam").Take(2))
-                        Assert.Equal({"contenuto", "cop macchina", "cop PM", "cop modulo"}, names.Skip(names.Count - 4))
-                        Dim content = book.Worksheet("sub.iam")
-                        Assert.Equal("sub.iam", content.Cell("F54").GetString())
-                        Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
-                        Assert.Equal({"2", "P-003", "Screw", "4"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(7, c).GetString()))
-                        Assert.InRange(content.Pictures.Single.Width, 100, 1000)
-                        Assert.Equal(ClosedXML.Excel.XLBorderStyleValues.Thin, content.Cell(7, 13).Style.Border.RightBorder)
-                        Exit Do
-                    End If
-                End Using
-            Catch ex As IOException
-            End Try
+            ' Read on the UI thread, where the Excel stand-in writes the workbook when the program is idle.
+            Ui.Run(Sub()
+                       Try
+                           Using s = File.OpenRead(copy), book As New ClosedXML.Excel.XLWorkbook(s)
+                               If book.Worksheets.Contains("sub.iam_1") Then
+                                   Dim names = book.Worksheets.Select(Function(w) w.Name).ToList()
+                                   Assert.Equal({"Cop Macchina ID_progetto", "sub.iam"}, names.Take(2))
+                                   Assert.Equal({"Cop Modulo sub.iam", "sub.iam_1"}, names.SkipWhile(Function(n) n <> "Cop Modulo sub.iam").Take(2))
+                                   Assert.Equal({"contenuto", "cop macchina", "cop PM", "cop modulo"}, names.Skip(names.Count - 4))
+                                   Dim content = book.Worksheet("sub.iam")
+                                   Assert.Equal("sub.iam", content.Cell("F54").GetString())
+                                   Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
+                                   Assert.Equal({"2", "P-003", "Screw", "4"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(7, c).GetString()))
+                                   Assert.InRange(content.Pictures.Single.Width, 100, 1000)
+                                   Assert.Equal(ClosedXML.Excel.XLBorderStyleValues.Thin, content.Cell(7, 13).Style.Border.RightBorder)
+                                   written = True
+                               End If
+                           End Using
+                       Catch ex As IOException
+                       End Try
+                   End Sub)
+            If written Then Exit Do
             Assert.True(Now < deadline, "The manual was not written.")
             Threading.Thread.Sleep(200)
         Loop
@@ -248,6 +275,11 @@ Public Class ManualTests
         Assert.False(File.Exists(Path.Combine(folder, "machine.dwfx")))
         Assert.Empty(Ui.Messages)
         Ui.Run(Sub() Assert.NotEqual(FormWindowState.Minimized, f.WindowState))
+        ' A second run works in the Inventor that the first one started.
+        Ui.Run(Sub()
+                   f.iCreateManual.PerformClick()
+                   Assert.Single(Application.OpenForms.Cast(Of Form).Where(Function(w) w.Text = "Autodesk Inventor Professional 2014"))
+               End Sub)
     End Sub
 
     <Fact>

@@ -111,32 +111,59 @@ Public Module Ui
         Return True
     End Function
 
+    ''' <summary>
+    ''' Runs an answer to a dialog, unless Mono's file dialog is busy drawing the pictures it lists
+    ''' (False: try again at the next tick). That drawing thread holds a lock while it waits for the UI
+    ''' thread, and closing the dialog takes the same lock on the UI thread: answering then would wait
+    ''' for good. The lock is taken here first, and kept while the dialog closes.
+    ''' </summary>
+    Private Function WhenIdle(f As Form, answer As Action) As Boolean
+        Dim dialog = TryCast(CommonDialogOf(f), FileDialog)
+        Dim view = If(dialog Is Nothing, Nothing, Field(dialog, "mwfFileView").GetValue(dialog))
+        Dim drawing = If(view Is Nothing, Nothing, Field(view, "thumbCreator").GetValue(view))
+        Dim busy = If(drawing Is Nothing, New Object, Field(drawing, "lockobject").GetValue(drawing))
+        If Not Monitor.TryEnter(busy) Then Return False
+        Try
+            answer()
+        Finally
+            Monitor.Exit(busy)
+        End Try
+        Return True
+    End Function
+
     ''' <summary>Runs on every tick of the UI thread, inside any modal loop too.</summary>
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) Then Continue For
-            seen.Add(f)
-            If IsMessageBox(f) Then Messages.Add(CStr(Field(f, "msgbox_text").GetValue(f)))
-            Dim answer As Func(Of Form, Boolean) = Nothing
-            SyncLock answers
-                If answers.Count > 0 Then answer = answers.Peek()
-            End SyncLock
-            If answer IsNot Nothing AndAlso answer(f) Then
-                SyncLock answers
-                    answers.Dequeue()
-                End SyncLock
-            ElseIf IsMessageBox(f) Then
-                Close(f, DialogResult.OK)
-            Else
-                Close(f, DialogResult.Cancel)
-            End If
+            WhenIdle(f, Sub()
+                            seen.Add(f)
+                            If IsMessageBox(f) Then Messages.Add(CStr(Field(f, "msgbox_text").GetValue(f)))
+                            Dim answer As Func(Of Form, Boolean) = Nothing
+                            SyncLock answers
+                                If answers.Count > 0 Then answer = answers.Peek()
+                            End SyncLock
+                            If answer IsNot Nothing AndAlso answer(f) Then
+                                SyncLock answers
+                                    answers.Dequeue()
+                                End SyncLock
+                            ElseIf IsMessageBox(f) Then
+                                Close(f, DialogResult.OK)
+                            Else
+                                Close(f, DialogResult.Cancel)
+                            End If
+                        End Sub)
         Next
         seen.RemoveAll(Function(f) Not f.Visible)
         ' A dialog that stays open, unanswered, for ten seconds is cancelled, so no test can hang.
         For Each f In seen.ToList()
             If Not waiting.ContainsKey(f) Then waiting(f) = 0
             waiting(f) += 1
-            If waiting(f) > 100 Then Close(f, DialogResult.Cancel) : f.Close()
+            If waiting(f) > 100 Then
+                WhenIdle(f, Sub()
+                                Close(f, DialogResult.Cancel)
+                                f.Close()
+                            End Sub)
+            End If
         Next
         For Each f In waiting.Keys.ToList()
             If Not seen.Contains(f) Then waiting.Remove(f)

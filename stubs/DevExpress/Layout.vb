@@ -222,6 +222,18 @@ Namespace DevExpress.XtraLayout
             Return area
         End Function
 
+        ''' <summary>
+        ''' The controls of the items not shown now (on another tab) are scaled with the others, so that
+        ''' each still stands beside its caption and below its tab header when it is shown.
+        ''' </summary>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            If specified = BoundsSpecified.Location Then Return
+            For Each c In hosted
+                If c.Parent IsNot Me Then c.Scale(factor)
+            Next
+        End Sub
+
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             ApplyLayout()

@@ -104,9 +104,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub SaveIfChanged(sender As Object, e As EventArgs)
             If Not dirty OrElse isReadOnly OrElse path Is Nothing Then Return
             dirty = False
-            Using s = File.Create(path)
-                Book.SaveAs(s)
-            End Using
+            ' Written whole once saved: ClosedXML reads the stream it saved to again at the next save.
+            Dim saved As New MemoryStream
+            Book.SaveAs(saved)
+            File.WriteAllBytes(path, saved.ToArray())
         End Sub
         Public Sub Close(Optional saveChanges As Object = Nothing, Optional fileName As Object = Nothing)
             SaveIfChanged(Nothing, EventArgs.Empty)
@@ -220,15 +221,25 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Ws = ws
             Me.Cells = cells
         End Sub
-        ''' <summary>The first cell's value; Nothing for an empty cell.</summary>
+        ''' <summary>
+        ''' The first cell's value as a plain value (number, boolean, date, time, else its text);
+        ''' Nothing for an empty cell. As in Excel, a text that reads as a number is stored as that number.
+        ''' </summary>
         Public Property Value As Object
             Get
                 Dim c = Cells.FirstCell
                 If c.IsEmpty Then Return Nothing
-                Return c.Value
+                Dim v = c.Value
+                If v.IsNumber Then Return v.GetNumber()
+                If v.IsBoolean Then Return v.GetBoolean()
+                If v.IsDateTime Then Return v.GetDateTime()
+                If v.IsTimeSpan Then Return v.GetTimeSpan()
+                Return v.ToString()
             End Get
             Set(v As Object)
-                Cells.Value = If(v, CObj(""))
+                Dim n As Double
+                If TypeOf v Is String AndAlso Double.TryParse(CStr(v), n) Then v = n
+                Cells.Value = XLCellValue.FromObject(v)
                 Ws.Wb.Changed()
             End Set
         End Property

@@ -10,8 +10,11 @@ Namespace Inventor
     Public Class Application
         Private window As System.Windows.Forms.Form
         Private activeValue As Document
+        ''' <summary>The applications made and not yet quit, in the order they started.</summary>
+        Friend Shared ReadOnly Running As New List(Of Application)
         Public Sub New()
             Documents = New Documents(Me)
+            Running.Add(Me)
         End Sub
         Public ReadOnly Property Documents As Documents
         Public ReadOnly Property TransientObjects As New TransientObjects
@@ -47,6 +50,7 @@ Namespace Inventor
             If window IsNot Nothing Then window.Close() : window.Dispose()
             window = Nothing
             Documents.Clear()
+            Running.Remove(Me)
         End Sub
     End Class
 
