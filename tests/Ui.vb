@@ -112,15 +112,20 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Runs an answer to a dialog, unless Mono's file dialog is busy drawing the pictures it lists
+    ''' Runs an answer to a dialog, unless Mono's file dialog may still be drawing the pictures it lists
     ''' (False: try again at the next tick). That drawing thread holds a lock while it waits for the UI
-    ''' thread, and closing the dialog takes the same lock on the UI thread: answering then would wait
-    ''' for good. The lock is taken here first, and kept while the dialog closes.
+    ''' thread, and closing the dialog takes the same lock on the UI thread, so an answer then would wait
+    ''' for good; a picture it draws after the dialog closed ends the program. So the thread is told to
+    ''' stop first, and the dialog is answered at a later tick, holding the lock while it closes.
     ''' </summary>
     Private Function WhenIdle(f As Form, answer As Action) As Boolean
         Dim dialog = TryCast(CommonDialogOf(f), FileDialog)
         Dim view = If(dialog Is Nothing, Nothing, Field(dialog, "mwfFileView").GetValue(dialog))
         Dim drawing = If(view Is Nothing, Nothing, Field(view, "thumbCreator").GetValue(view))
+        If drawing IsNot Nothing AndAlso Not CBool(Field(drawing, "stopped").GetValue(drawing)) Then
+            Field(drawing, "stopped").SetValue(drawing, True)
+            Return False
+        End If
         Dim busy = If(drawing Is Nothing, New Object, Field(drawing, "lockobject").GetValue(drawing))
         If Not Monitor.TryEnter(busy) Then Return False
         Try
