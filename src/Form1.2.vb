@@ -293,7 +293,8 @@ Partial Public Class Form1
 
         ' Mixing an assembly load with a folder search in one tree needs the user's consent. The
         ' prompt only appears when a different load mode already has nodes. Cancel leaves the tree
-        ' as it is. OK clears the tree, its name table and the counters, but only when the tree has columns.
+        ' as it is. OK clears the tree, its name table and the counters, but only when the tree has
+        ' columns.
         If convertiDis.loadMode <> "" AndAlso convertiDis.loadMode <> currLM AndAlso convertiDis.InvTree.Nodes.Count > 0 Then
             Dim result As MsgBoxResult = MsgBox(msgConvClearOnNewTypeBrowse, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
             If result = vbCancel Then

@@ -104,7 +104,8 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub SaveIfChanged(sender As Object, e As EventArgs)
             If Not dirty OrElse isReadOnly OrElse path Is Nothing Then Return
             dirty = False
-            ' Written whole once saved: ClosedXML reads the stream it saved to again at the next save.
+            ' Saved to memory first: ClosedXML reads the stream it last saved to again at the next save,
+            ' and a save that fails leaves the file as it was.
             Dim saved As New MemoryStream
             Book.SaveAs(saved)
             File.WriteAllBytes(path, saved.ToArray())
