@@ -125,21 +125,17 @@ Public Class DrawingsTests
     <Fact>
     Public Sub CellButtonsPickThePdfAndAddDxfFiles()
         Open(Order("d3"))
-        Dim files = {"c.pdf", "d.pdf", "b.dxf", "e.dxf"}.Select(Function(n) Path.Combine(folder, n)).ToArray()
-        For Each name In files
-            File.WriteAllText(name, "x")
-        Next
-        ' Picks one after the other on the same cell all land.
-        For Each pick In {"File PDF:0", "File PDF:1", "File DXF:2", "File DXF:3", "File PDF:-1"}
-            Dim parts = pick.Split(":"c)
-            Ui.ExpectPath(If(parts(1) = "-1", Nothing, files(CInt(parts(1)))))
-            Ui.Run(Sub() ClickButton(parts(0)))
+        ' Two picks in a row on the same cell both land; a cancelled one changes nothing.
+        For Each pick In {(cell:="File PDF", name:="c.pdf"), (cell:="File PDF", name:="d.pdf"), (cell:="File DXF", name:="b.dxf"), (cell:="File DXF", name:="e.dxf"), (cell:="File PDF", name:=Nothing)}
+            If pick.name IsNot Nothing Then File.WriteAllText(Path.Combine(folder, pick.name), "x")
+            Ui.ExpectPath(If(pick.name Is Nothing, Nothing, Path.Combine(folder, pick.name)))
+            Ui.Run(Sub() ClickButton(pick.cell))
         Next
         Ui.Run(Sub()
                    Grid.EndEdit()
                    Dim row = Table().Rows(0)
-                   Assert.Equal(files(1), row("File PDF"))
-                   Assert.Equal(String.Join(";", Path.Combine(folder, "a.dxf"), files(2), files(3)), row("File DXF"))
+                   Assert.Equal(Path.Combine(folder, "d.pdf"), row("File PDF"))
+                   Assert.Equal(String.Join(";", {"a.dxf", "b.dxf", "e.dxf"}.Select(Function(n) Path.Combine(folder, n))), row("File DXF"))
                End Sub)
     End Sub
 
