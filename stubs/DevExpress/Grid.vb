@@ -88,12 +88,14 @@ Namespace DevExpress.XtraGrid
         Private pressed As Integer = -1
         ''' <summary>
         ''' Shows the columns in this order. Mono numbers the display indexes again after each change and
-        ''' keeps equal ones in column order, so each column in turn is sent past the last one.
+        ''' keeps equal ones in column order, so each column in turn is sent past the last one; nor does
+        ''' it paint the grid again by itself.
         ''' </summary>
         Friend Sub ShowInOrder(order As List(Of DataGridViewColumn))
             For Each c In order
                 c.DisplayIndex = Columns.Count
             Next
+            Invalidate()
         End Sub
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim hit = HitTest(e.X, e.Y)
