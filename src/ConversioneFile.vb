@@ -133,11 +133,14 @@ Public Class ConversioneFile
         InvTree.Columns(0).Visible = True
         InvTree.Columns.Add()
         InvTree.Columns(1).Caption = capTreeIdw.Trim
+        ' The caption is also the field name, by which these columns are looked up below.
+        InvTree.Columns(1).FieldName = capTreeIdw.Trim
         InvTree.Columns(1).Visible = True
         InvTree.Columns(1).OptionsColumn.FixedWidth = True
         InvTree.Columns(1).AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
         InvTree.Columns.Add()
         InvTree.Columns(2).Caption = capTreeIpn.Trim
+        InvTree.Columns(2).FieldName = capTreeIpn.Trim
         InvTree.Columns(2).Visible = True
         InvTree.Columns(2).OptionsColumn.FixedWidth = True
         InvTree.Columns(2).AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
@@ -237,11 +240,14 @@ Public Class ConversioneFile
         InvTree.Columns(0).Visible = True
         InvTree.Columns.Add()
         InvTree.Columns(1).Caption = capTreeIdw.Trim
+        ' The caption is also the field name, by which these columns are looked up below.
+        InvTree.Columns(1).FieldName = capTreeIdw.Trim
         InvTree.Columns(1).Visible = True
         InvTree.Columns(1).OptionsColumn.FixedWidth = True
         InvTree.Columns(1).AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
         InvTree.Columns.Add()
         InvTree.Columns(2).Caption = capTreeIpn.Trim
+        InvTree.Columns(2).FieldName = capTreeIpn.Trim
         InvTree.Columns(2).Visible = True
         InvTree.Columns(2).OptionsColumn.FixedWidth = True
         InvTree.Columns(2).AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
@@ -452,7 +458,7 @@ Public Class ConversioneFile
         IndiceImmagine.Add(".empty", imgIndex + 3)
         InvTree.StateImageList = icoConv
         On Error GoTo 0
-        Return True
+        Return CaricaAmbienteOk
     End Function
     ''' <summary>
     ''' A variant with the fixed icons first at 0 to 3 and the extension icons from 4 on. An
@@ -537,7 +543,7 @@ Public Class ConversioneFile
         Next
         InvTree.StateImageList = icoConv
         On Error GoTo 0
-        Return True
+        Return CaricaAmbienteOk
     End Function
     ''' <summary>
     ''' Builds the 16-pixel state icons used by InvTree and a 32-pixel list of file icons.
@@ -598,7 +604,7 @@ Public Class ConversioneFile
             'fine  provvisorio, per le immagini 32
         Next
         InvTree.StateImageList = icoConv
-        Return True
+        Return CaricaAmbienteOk
     End Function
     ''' <summary>
     ''' Adds one node per bill-of-materials row of oParentDoc under parentNode and recurses into
@@ -672,8 +678,8 @@ Public Class ConversioneFile
                     fullInvName = oCompDef.Document.fullfilename
                     invExt = Path.GetExtension(fullInvName)
                     reversi = ""
-                    ' An invalid component ends this level. Later rows of this assembly are not
-                    ' listed, while the calling level goes on with its next row.
+                    ' An invalid component gets no node, and the next row of this assembly
+                    ' follows.
                     If Not FileValido(fullInvName, reversi) Then
                         If reversi <> "" Then
                             If errMsgVerifica = "" Then
@@ -682,7 +688,7 @@ Public Class ConversioneFile
                                 errMsgVerifica = errMsgVerifica & vbCrLf & reversi
                             End If
                         End If
-                        Exit Sub
+                        Continue For
                     End If
                     'get part number
                     Dim listaProp As Object
@@ -848,12 +854,14 @@ Public Class ConversioneFile
         End If
 
         Dim lista As ArrayList
-        ' Every node with the same column-0 text takes this node's state. A part listed under
-        ' several assemblies is therefore checked or cleared everywhere at once.
+        ' Every node with the same column-0 text takes this node's state, and the counter follows
+        ' each one that changes. A part listed under several assemblies is therefore checked or
+        ' cleared everywhere at once.
         Dim myTreeOp As TreeListOperationFindNodeByText = New TreeListOperationFindNodeByText(InvTree.Columns(0), e.Node.Item(0), True)
         InvTree.NodesIterator.DoOperation(myTreeOp)
         lista = myTreeOp.listaNodi
         For Each nodoFiglio As TreeListNode In lista
+            If nodoFiglio.Checked <> e.Node.Checked Then totCheckedIdw += If(e.Node.Checked, 1, -1)
             nodoFiglio.Checked = e.Node.Checked
         Next
         With Form1
@@ -1022,12 +1030,14 @@ Public Class ConversioneFile
                         ElaboraCambioCartiglio(fullFileNameIdw, oSourceDoc)
                     End If
                 End If
-                ' A failed conversion ends this loop. The ByRef flag carries the failure back to
-                ' the caller.
+                ' A failed conversion ends this loop and the loops of the levels above. The ByRef
+                ' flag carries the failure back to the caller.
                 If Not conversioneOk Then Exit Sub
             End If
             If nodo.HasChildren Then
                 ScorriNodi(nodo.Nodes, tipoConversione, InvApp, oSourceDoc, conversioneOk)
+                ' A failure below this node ends this level's loop too.
+                If Not conversioneOk Then Exit Sub
             End If
         Next
     End Sub
@@ -1636,9 +1646,9 @@ trapError:
 
             If TypeOf appDocument Is Inventor.DrawingDocument Then
                 oOptions.Value("Publish_Mode") = Inventor.DWFPublishModeEnum.kCustomDWFPublish
-                ' With Publish_All_Sheets at 0, the custom publish takes its sheet list from the
-                ' Sheets map: one entry with its 3D model and one without.
-                oOptions.Value("Publish_All_Sheets") = 0
+                ' With Publish_All_Sheets at 1 every sheet of the drawing is published. The Sheets
+                ' map below counts only at 0.
+                oOptions.Value("Publish_All_Sheets") = 1
                 oSheetsOpts = invApp.TransientObjects.CreateNameValueMap
                 oSheetOpts = invApp.TransientObjects.CreateNameValueMap
                 oSheetOpts.Add("Name", "Sheet:1")
@@ -1712,7 +1722,8 @@ trapError:
 
             If TypeOf appDocument Is Inventor.DrawingDocument Then
                 oOptions.Value("Publish_Mode") = Inventor.DWFPublishModeEnum.kCustomDWFPublish
-                oOptions.Value("Publish_All_Sheets") = 0
+                ' Every sheet is published, as in the DWFx export.
+                oOptions.Value("Publish_All_Sheets") = 1
                 oSheetsOpts = invApp.TransientObjects.CreateNameValueMap
                 oSheetOpts = invApp.TransientObjects.CreateNameValueMap
                 oSheetOpts.Add("Name", "Sheet:1")
@@ -1762,8 +1773,9 @@ trapError:
         End If
     End Sub
     Public Sub SostiuisciCartiglio(ByVal oSourceDoc As Inventor.DrawingDocument, ByVal oTargetDoc As Inventor.DrawingDocument, ByVal ThisApplication As Inventor.Application)
-        ' Under Resume Next a failing step is skipped and the rest still runs. A drawing can
-        ' therefore end with only part of the swap, and no error reaches the caller.
+        ' Under Resume Next a failing step is skipped and the rest still runs, such as deleting a
+        ' title block or border that a sheet does not have. Only a failed copy of the new title
+        ' block and border is raised to the caller.
         On Error Resume Next
         Dim oSheet As Inventor.Sheet
         Dim oNewSheet As Inventor.Sheet
@@ -1784,6 +1796,12 @@ trapError:
         oTitleBlockDef = oNewSheet.TitleBlock.Definition
         Dim oBorderDef As Inventor.BorderDefinition
         oBorderDef = oNewSheet.Border.Definition
+        ' Without both copied definitions the swap can't be made: the error goes to the caller,
+        ' which then saves nothing.
+        If oTitleBlockDef Is Nothing Or oBorderDef Is Nothing Then
+            On Error GoTo 0
+            Err.Raise(5)
+        End If
 
         ' Delete the copied sheet from the target document
         oNewSheet.Delete()
@@ -1877,6 +1895,8 @@ trapError:
             Dim sFullFileName As String = ButtonEdit1.Text
             orCart = inventorApp.Documents.Open(sFullFileName, False)
             Dim conversioneOK As Boolean = True
+            ' Every checked drawing is swapped, also those a conversion before has handled.
+            listaElaborati = New ArrayList
             ScorriNodi(InvTree.Nodes, "cambiaCart", inventorApp, orCart, conversioneOK)
             'Chiudi cartiglio
             If Not orCart Is Nothing Then orCart.Close(False)

@@ -170,12 +170,15 @@ Partial Public Class Form1
             Dim ans As MsgBoxResult = MsgBox("Il progetto corrente è stato modificato. Vuoi salvare le modifiche?", MsgBoxStyle.YesNoCancel)
             If ans = MsgBoxResult.Yes Then
                 salvaProgettoLista()
+                ' A save dialog cancelled leaves the project unsaved, so it is kept.
+                If blnManualProjectEdited Then Exit Sub
             ElseIf ans = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
         End If
         manuale.PulisciAlberi()
         fullFileNameManuale = ""
+        blnManualProjectEdited = False
         Me.Text = "ToDoT - Nuovo progetto manuale"
     End Sub
 
@@ -222,22 +225,23 @@ Partial Public Class Form1
 
             ' Here the icons come from the programs registered for each extension, and each image
             ' is added under its extension as key. The key lookup that follows finds the index to
-            ' assign. The PDF, DWG and DXF icons are set as large images.
+            ' assign. The PDF, DWG and DXF icons are set as large images; an extension with no
+            ' program found gets none.
             If RibbonForm.UseAdvancedDisplayRectangle Then
                 Dim currExt As String = ".PDF"
                 Dim currAppExe As String = getApplicationForExtension(currExt).ToString.Replace("""", "")
-                ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
+                If currAppExe <> "" Then ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
                 Dim ii As Image
                 ii = ribbonImageCollectionLarge.Images(currExt)
                 iIDW_PDF.LargeImageIndex = ribbonImageCollectionLarge.Images.IndexOf(ii)
                 currExt = ".DWG"
                 currAppExe = getApplicationForExtension(currExt).ToString.Replace("""", "")
-                ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
+                If currAppExe <> "" Then ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
                 ii = ribbonImageCollectionLarge.Images(currExt)
                 iIDW_DWG.LargeImageIndex = ribbonImageCollectionLarge.Images.IndexOf(ii)
                 currExt = ".DXF"
                 currAppExe = getApplicationForExtension(currExt).ToString.Replace("""", "")
-                ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
+                If currAppExe <> "" Then ribbonImageCollectionLarge.Images.Add(Drawing.Icon.ExtractAssociatedIcon(currAppExe).ToBitmap, currExt)
                 ii = ribbonImageCollectionLarge.Images(currExt)
                 iIDW_DXF.LargeImageIndex = ribbonImageCollectionLarge.Images.IndexOf(ii)
             Else
@@ -475,7 +479,8 @@ Partial Public Class Form1
     ''' Looks up the program that opens a file extension. It goes from HKEY_CLASSES_ROOT\&lt;ext&gt;
     ''' to the ProgID, then reads the ProgID's Shell\Open\Command default value. A missing leading
     ''' dot is added, so "pdf" and ".pdf" give the same result. The result is an empty string when
-    ''' the extension key is missing or its default value is empty.
+    ''' the extension key is missing, its default value is empty or missing, or the type has no open
+    ''' command.
     ''' </summary>
     Shared Function getApplicationForExtension(ByVal ext As String) As String
         Dim roKey = Registry.ClassesRoot
@@ -487,10 +492,15 @@ Partial Public Class Form1
 
         roKey = roKey.OpenSubKey(ext)
         If Not roKey Is Nothing Then
-            Dim extName As String = roKey.GetValue("").ToString()
+            Dim extName As String = roKey.GetValue("", "").ToString()
+            roKey.Close()
             If extName <> "" Then
                 roKey = Registry.ClassesRoot.OpenSubKey(extName & "\Shell\Open\Command")
-                appFullFileName = roKey.GetValue("").ToString()
+                ' A type with no open command gives an empty string too.
+                If Not roKey Is Nothing Then
+                    appFullFileName = roKey.GetValue("", "").ToString()
+                    roKey.Close()
+                End If
                 ' The lazy pattern keeps only the first quoted segment, and Groups(0) still
                 ' includes the quotes. For a command of "app.exe" "%1" this returns "app.exe" with
                 ' its quotes, which is why callers strip quote characters. A command with no

@@ -310,6 +310,8 @@ Partial Public Class Form1
             msgret = MsgBox("Il progetto corrente è stato modificato. Vuoi salvare le modifiche?", MsgBoxStyle.YesNoCancel)
             If msgret = MsgBoxResult.Yes Then
                 salvaProgettoLista()
+                ' A save dialog cancelled leaves the project unsaved, so nothing is opened.
+                If blnManualProjectEdited Then Exit Sub
             ElseIf msgret = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
@@ -362,6 +364,7 @@ Partial Public Class Form1
 
                 manuale.LeggiStrutturaDaXml(ofDialog.FileName)
                 fullFileNameManuale = ofDialog.FileName
+                blnManualProjectEdited = False
                 Me.Text = "ToDoT - " + Path.GetFileNameWithoutExtension(fullFileNameManuale)
 
                 ' Passing False replaces the file contents, so only the most recent folder is

@@ -218,11 +218,11 @@ Public Class GestioneDisegni
             Dim cella = xlWsh.cells(1, numeroColonna)
             Dim str As String = cella.value
             If str IsNot Nothing Then
-                If xlsDataTable.Columns.Contains(str) Then
-                    ' A repeated header gets "_1" appended, because DataTable column names must be
-                    ' unique.
+                Do While xlsDataTable.Columns.Contains(str)
+                    ' A repeated header gets "_1" appended until it is unique, because DataTable
+                    ' column names must be: "Note", "Note_1", "Note_1_1".
                     str = str & "_1"
-                End If
+                Loop
                 dataColumn = New DataColumn(str, System.Type.GetType("System.String"))
                 xlsDataTable.Columns.Add(dataColumn)
             Else
@@ -320,8 +320,9 @@ Public Class GestioneDisegni
         gridView1.Columns.Clear()
 
         ' Restoring needs the new columns to exist, hence the load and ForceInitialize before
-        ' RestoreLayoutFromXml.
-        CaricaDatiDaXLS(NomeFoglio)
+        ' RestoreLayoutFromXml. The sheet is loaded as a file is, with its read-only columns and
+        ' browse buttons.
+        CaricaFileExcel(NomeFoglio)
         With gridControl
             .ForceInitialize()
         End With
@@ -384,12 +385,14 @@ Public Class GestioneDisegni
         CaricaFileExcel()
 
     End Sub
-    Public Sub CaricaFileExcel()
+    Public Sub CaricaFileExcel(Optional ByVal foglio As String = "")
         Dim ultimoFoglio As String = "dc"
         Dim test As String
-        ' The sheet name written by SalvaLayout is reused, and "dc" is used when the file does not
-        ' exist.
-        If File.Exists(tmpFileLastSheet) Then
+        ' The sheet asked for is loaded. Else the sheet name written by SalvaLayout is reused, and
+        ' "dc" is used when the file does not exist.
+        If foglio <> "" Then
+            ultimoFoglio = foglio
+        ElseIf File.Exists(tmpFileLastSheet) Then
             test = My.Computer.FileSystem.ReadAllText(tmpFileLastSheet)
             ultimoFoglio = test
         End If
@@ -487,6 +490,7 @@ Public Class GestioneDisegni
         contenutoMail = contenutoMail & "Verifichiamo che funziona"
 
         With OutMail
+            .body = contenutoMail
             .attachments.add(fileDaAllegare)
             .display
         End With

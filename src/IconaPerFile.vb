@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic
 Imports System.Drawing
 ''' <summary>
 ''' Looks up the shell icon for a file type by passing SHGetFileInfo a file named "_." plus the
-''' extension in the current directory.
+''' extension in the temp folder.
 ''' </summary>
 Public Class IconaPerFile
 
@@ -91,9 +91,9 @@ Public Class IconaPerFile
         End If
 
         Const dir As String = "_"
-        Dim startingDirectory As String = IIf(Environment.CurrentDirectory.EndsWith("\"), Environment.CurrentDirectory, Environment.CurrentDirectory & "\")
-        ' path is an extension without its dot. For example, "txt" with current directory C:\work
-        ' gives C:\work\_.txt.
+        Dim startingDirectory As String = IIf(System.IO.Path.GetTempPath.EndsWith("\"), System.IO.Path.GetTempPath, System.IO.Path.GetTempPath & "\")
+        ' path is an extension without its dot. For example, "txt" with temp folder C:\Temp gives
+        ' C:\Temp\_.txt.
         Dim punto As String = startingDirectory & dir & "." & path
         Dim chiusura As Boolean = False
         Dim shilIcon As New IntPtr()
@@ -111,9 +111,10 @@ Public Class IconaPerFile
         If (chiusura = True) Then
             System.IO.File.Delete(punto)
         End If
-        ' Icon.FromHandle does not take ownership of fi.hIcon, so disposing the returned Icon
-        ' leaves the shell handle alive.
-        Return Icon.FromHandle(fi.hIcon)
+        ' Icon.FromHandle does not take ownership of fi.hIcon, so a copy is returned and the shell
+        ' handle is destroyed.
+        GetIcon = Icon.FromHandle(fi.hIcon).Clone
+        DestroyIcon(fi.hIcon)
 
     End Function
 

@@ -132,7 +132,7 @@ FineErrore:
 
         Dim ri As New DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
         InvTree.RepositoryItems.Add(ri)
-        treeImageTry = InvTree.Columns("Tavola")
+        treeImageTry = InvTree.Columns(1)
         treeImageTry.ColumnEdit = ri
 
         ' Nodes are added between BeginUnboundLoad and EndUnboundLoad so the tree does not redraw
@@ -182,6 +182,8 @@ FineErrore:
         InvTree.OptionsBehavior.Editable = False
         InvTree.OptionsBehavior.DragNodes = True
         InvTree.Columns(1).Width = 4
+        apprenticeDoc.Close()
+        apprenticeC.Close()
     End Sub
     Private Sub GetComponents(ByVal InCollection As Inventor.ComponentOccurrences, _
                               ByVal Level As Long, parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode)
@@ -435,22 +437,17 @@ FineErrore:
             ' Drawing specific options.
             If TypeOf oDoc Is Inventor.DrawingDocument Then
                 options.Value("Publish_Mode") = Inventor.DWFPublishModeEnum.kCustomDWFPublish
-                ' Only the sheets listed under "Sheets" are published. Their names are fixed here
-                ' and do not follow the sheet editaDis activated.
+                ' Only the sheets listed under "Sheets" are published: the one editaDis chose and
+                ' activated.
                 options.Value("Publish_All_Sheets") = 0
 
                 'Add the custom XData to a File Section 
                 Dim customXData As Inventor.NameValueMap = invApp.TransientObjects.CreateNameValueMap()
 
                 Dim xDataSheet1 As Inventor.NameValueMap = invApp.TransientObjects.CreateNameValueMap()
-                xDataSheet1.Add("Name", "Sheet:1")
+                xDataSheet1.Add("Name", DirectCast(oDoc, Inventor.DrawingDocument).ActiveSheet.Name)
                 xDataSheet1.Add("3DModel", True)
                 customXData.Value("Sheet1") = xDataSheet1
-
-                Dim xDataSheet3 As Inventor.NameValueMap = invApp.TransientObjects.CreateNameValueMap()
-                xDataSheet3.Add("Name", "Sheet3:3")
-                xDataSheet3.Add("3DModel", False)
-                customXData.Value("Sheet2") = xDataSheet3
 
                 options.Value("Sheets") = customXData
             End If

@@ -349,6 +349,7 @@ Partial Public Class Manuale
                 regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(curIco & "\CurVer", False)
                 curIco = regKey.GetValue(Nothing)
                 If Not curIco Is Nothing Then
+                    regKey.Close()
                     regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(curIco & "\DefaultIcon", False)
                     curIco = regKey.GetValue(Nothing)
                 End If
@@ -359,23 +360,24 @@ Partial Public Class Manuale
             icoBroken = curIco.Split(",")
 
             icoManual.Images.Add(doctypes(ctr).ToUpper, ReturnIcon(icoBroken(0), icoBroken(1), True).ToBitmap())
-            IndiceImmagine.Add(doctypes(ctr).ToUpper, ctr)
+            ' The index is the icon's place in icoManual, -1 when it could not be added.
+            IndiceImmagine.Add(doctypes(ctr).ToUpper, icoManual.Images.IndexOfKey(doctypes(ctr).ToUpper))
 
         Next
 
-        ' After the loop ctr equals 9, so the four shell32.dll icons take indices 9 to 12 after
-        ' the nine file types.
+        ' After the loop ctr equals 9, so the four shell32.dll icons are added under the keys 9 to
+        ' 12, after the file types' icons.
         icoManual.Images.Add(ctr, ReturnIcon(My.Computer.FileSystem.CombinePath(System.Environment.SystemDirectory, "shell32.dll"), 3, True).ToBitmap())
-        IndiceImmagine.Add(".folder", ctr)
+        IndiceImmagine.Add(".folder", icoManual.Images.IndexOfKey(ctr))
 
         icoManual.Images.Add(ctr + 1, ReturnIcon(My.Computer.FileSystem.CombinePath(System.Environment.SystemDirectory, "shell32.dll"), 4, True).ToBitmap())
-        IndiceImmagine.Add(".openfolder", ctr + 1)
+        IndiceImmagine.Add(".openfolder", icoManual.Images.IndexOfKey(ctr + 1))
 
         icoManual.Images.Add(ctr + 2, ReturnIcon(My.Computer.FileSystem.CombinePath(System.Environment.SystemDirectory, "shell32.dll"), 266, True).ToBitmap())
-        IndiceImmagine.Add(".page", ctr + 2)
+        IndiceImmagine.Add(".page", icoManual.Images.IndexOfKey(ctr + 2))
 
         icoManual.Images.Add(ctr + 3, ReturnIcon(My.Computer.FileSystem.CombinePath(System.Environment.SystemDirectory, "shell32.dll"), 49, True).ToBitmap())
-        IndiceImmagine.Add(".empty", ctr + 3)
+        IndiceImmagine.Add(".empty", icoManual.Images.IndexOfKey(ctr + 3))
 
         ' All three trees share the same image list and its keys.
         InvTree.StateImageList = icoManual
@@ -383,7 +385,7 @@ Partial Public Class Manuale
         TreeList2.StateImageList = icoManual
 
         On Error GoTo 0
-        Return True
+        Return CaricaAmbiente
     End Function
 
 #End Region

@@ -56,9 +56,9 @@ Partial Public Class Manuale
                         Dim C As Inventor.PartsListCell
                         C = R.Item(j)
                         ' Column j of the parts list lands in sheet column 8 + j, so column 1 goes
-                        ' to column 9; the titled columns below then overwrite fixed columns 9,
-                        ' 13, 10 and 11.
-                        shNew.cells(riga, 8 + j).Value = C.Value
+                        ' to column 9, unless a titled column has already filled it; the titled
+                        ' columns below then overwrite fixed columns 9, 13, 10 and 11.
+                        If shNew.cells(riga, 8 + j).Value Is Nothing Then shNew.cells(riga, 8 + j).Value = C.Value
 
 
                         If (pl.PartsListColumns.Item(j).Title = "ELEMENTO") Then
@@ -205,6 +205,7 @@ Partial Public Class Manuale
 
             wb = Nothing
             objXl.Workbooks.Close()
+            objXl.Quit()
             objXl = Nothing
         End If
     End Sub
@@ -262,7 +263,8 @@ Partial Public Class Manuale
     End Sub
     Private Sub TreeList2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeList2.DragEnter
         Dim sourceNode As TreeListNode = GetDragNode(e.Data)
-        If sourceNode Is Nothing Then
+        ' A node without a Tag, such as a workbook's root in CopTree, is neither a sheet nor a model.
+        If sourceNode Is Nothing OrElse sourceNode.Tag Is Nothing Then
             e.Effect = DragDropEffects.None
             Return
         End If

@@ -108,6 +108,8 @@ Partial Public Class Manuale
         Me.PictureEdit1.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
 
         PictureEdit1.Image = imgThumbNail
+        apprenticeSvrDoc.Close()
+        oAppApprentice.Close()
     End Sub
 
     Private Sub InvTree_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles InvTree.DragDrop
@@ -204,7 +206,8 @@ Partial Public Class Manuale
                             GeneraImmagineTavolaPerManuale(fullFileTavola, fullFileNameImg, currentRow(0), destFolder)
 
                             Dim ImgPath As String = Path.Combine(destFolder, Path.GetFileName(fullFileNameImg))
-                            My.Computer.FileSystem.CopyFile(fullFileNameImg, ImgPath, True)
+                            ' A drawing with no sheet to print gives no image to copy.
+                            If fullFileNameImg <> "" Then My.Computer.FileSystem.CopyFile(fullFileNameImg, ImgPath, True)
                         End If
                     End If
                 End If
@@ -467,7 +470,7 @@ Partial Public Class Manuale
         Dim repo As New RepositoryItemPictureEdit
         Me.InvTree.RepositoryItems.Add(repo)
 
-        Dim TreeListColumn1 As DevExpress.XtraTreeList.Columns.TreeListColumn = Me.InvTree.Columns("Tavola")
+        Dim TreeListColumn1 As DevExpress.XtraTreeList.Columns.TreeListColumn = Me.InvTree.Columns(1)
         TreeListColumn1.ColumnEdit = repo
 
         ' Node appends are batched until EndUnboundLoad below.

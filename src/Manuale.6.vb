@@ -176,8 +176,8 @@ Partial Public Class Manuale
                         End If
                     Else
                         ' The cover name is passed only when the parent tag is exactly "DOC", with
-                        ' no "$" suffix.
-                        If oChild.ParentNode.Tag = "DOC" Then
+                        ' no "$" suffix. A node at the root has no parent and no cover.
+                        If oChild.ParentNode IsNot Nothing AndAlso oChild.ParentNode.Tag = "DOC" Then
                             CompilaFogliAssiemi3(oChild.ParentNode.Item(0).ToString, nomeElemento)
                         Else
                             CompilaFogliAssiemi3("", nomeElemento)
@@ -198,6 +198,10 @@ Partial Public Class Manuale
 
     Public Sub GeneraManualeDaAlbero()
         projectId = "ID_progetto"
+        ' Each run builds its manual from a new copy of its own template: the workbook of a run
+        ' before is saved and closed, and nuovoFoglio sets Excel up again.
+        If blnExcelOpen Then wbNew.Close(True)
+        blnExcelOpen = False
         LeggiNodiManuale(TreeList2.Nodes)
 
     End Sub

@@ -99,9 +99,9 @@ Partial Public Class Manuale
 
 
             For Each oCompO As Inventor.ComponentOccurrence In ooDRV.ReferencedDocumentDescriptor.ReferencedDocument.ComponentDefinition.Occurrences
-                ' The occurrence name is cut at the first ":", so "Bolt:2" is compared as "Bolt".
-                ' Occurrence names are expected to carry that ":" suffix.
-                If NomeComp = Mid(oCompO.Name, 1, InStr(oCompO.Name, ":") - 1) Then
+                ' The occurrence name is cut at the first ":", so "Bolt:2" is compared as "Bolt". A
+                ' name without ":" is compared whole.
+                If NomeComp = Split(oCompO.Name, ":")(0) Then
                     For Each vv As Inventor.DrawingCurve In ooDRV.DrawingCurves(oCompO)
                         For Each curveSegment As Inventor.DrawingCurveSegment In vv.Segments
                             dCurves.Add(curveSegment)
@@ -120,8 +120,6 @@ Partial Public Class Manuale
         Dim oPdfTranAddIn As Inventor.TranslatorAddIn = _
         CType(invApp.ApplicationAddIns.ItemById( _
             "{0AC6FD96-2F4D-42CE-8BE0-8AEA580399E4}"), Inventor.TranslatorAddIn)
-
-        oDocument = invApp.ActiveDocument
 
         Dim oContext As Inventor.TranslationContext
         oContext = invApp.TransientObjects.CreateTranslationContext
@@ -210,7 +208,7 @@ Partial Public Class Manuale
                 Dim sval As String = ooNode.Item(0)
                 If Not ooNode.ParentNode Is Nothing Then
                     Dim parSval As String = ooNode.ParentNode.Item(0)
-                    Dim firsChar As String = parSval(0)
+                    Dim firsChar As String = Strings.Left(parSval, 1)
                     If Not ooNode.ParentNode.Item(0) = Nothing Then
                         ' Lines are written in pre-order as "child$parent", and roots are written
                         ' as the bare name. ScorriStrutturaManuale depends on this "$" layout and
@@ -287,8 +285,9 @@ Partial Public Class Manuale
                             'COP MODULO
                             If bCopMod = True Then
                                 ' The module label is the upper-cased heading with "COP MODULO"
-                                ' removed and trimmed, so "cop modulo 3" gives "3".
-                                moduli.Add(field(0), Trim(Replace(UCase(nomeFoglio), "COP MODULO", "")))
+                                ' removed and trimmed, so "cop modulo 3" gives "3". A child listed
+                                ' twice is kept once.
+                                moduli(field(0)) = Trim(Replace(UCase(nomeFoglio), "COP MODULO", ""))
 
                             Else
                                 'caso componenti isometrico

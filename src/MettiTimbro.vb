@@ -59,7 +59,7 @@ Public Class MettiTimbro
         Dim riCheckEdit As New DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
         ' The picture editor makes column 1 show the icon image held in the node data.
         InvTree.RepositoryItems.Add(riCheckEdit)
-        oCol = InvTree.Columns.Item("Tavola")
+        oCol = InvTree.Columns.Item(1)
         oCol.ColumnEdit = riCheckEdit
 
         'con questo comando fa in modo da fornire il tree precaricato
@@ -93,15 +93,15 @@ Public Class MettiTimbro
 
         node = InvTree.AppendNode(objectArray, pNode)
         node.StateImageIndex = IndiceImmagine(UCase(extension))
-        ' Tags are "CAD$path" for models and "FOLDER$path" for folders. ScorriNodi splits them on
-        ' "$".
+        ' Tags are "CAD$path" for models and "FOLDER$path" for folders. Clicks and ScorriNodi take
+        ' the node's path from its Tag.
         node.Tag = "CAD$" & fullFileName
         ' Only items that have a drawing start checked, so by default only those are converted.
         node.Checked = IdwPresente
 
 
-        ' The key must equal the text in column 0, because clicks and conversion look up the path
-        ' by that text. A second file with the same display name keeps the first path.
+        ' The key is the text in column 0. A second file with the same display name keeps the first
+        ' path.
         If Not ListaFileCad.Contains(InvDoc.DisplayName) Then
             ListaFileCad.Add(InvDoc.DisplayName, fullFileName) 'inserisco quindi nella lista e per la key il nome del file
         End If
@@ -130,9 +130,9 @@ Public Class MettiTimbro
     End Sub
 
     ''' <summary>
-    ''' Always returns True, because errors while reading the registry or extracting icons are
-    ''' swallowed by On Error Resume Next. It must run before any node is added, since it fills
-    ''' icoManual and IndiceImmagine and sets StateImageList.
+    ''' Returns False when Inventor's executable can't be read from the registry. Errors while
+    ''' extracting icons are swallowed by On Error Resume Next. It must run before any node is
+    ''' added, since it fills icoManual and IndiceImmagine and sets StateImageList.
     ''' </summary>
     Public Function CaricaAmbiente() As Boolean
 
@@ -186,7 +186,7 @@ Public Class MettiTimbro
                 oRegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(tipoFile & "\CurVer", False)
                 tipoFile = oRegKey.GetValue(Nothing)
                 If tipoFile IsNot Nothing Then
-
+                    oRegKey.Close()
                     oRegKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(tipoFile & "\DefaultIcon", False)
 
                     tipoFile = oRegKey.GetValue(Nothing)
@@ -201,28 +201,28 @@ Public Class MettiTimbro
             arrIcon = CType(tipoFile, String).Split(CType(",", Char))
 
             icoManual.Images.Add(CType(vetImmagini(idx), String).ToUpper(), ReturnIcon(arrIcon(0), CInt(arrIcon(1)), True).ToBitmap)
-            ' The stored index is the position in vetImmagini. It matches the image's position in
-            ' icoManual only while every earlier Add succeeded.
-            IndiceImmagine.Add(CType(vetImmagini(idx), String).ToUpper(), idx)
+            ' The stored index is the image's position in icoManual, or -1 (no icon) when its Add
+            ' failed.
+            IndiceImmagine.Add(CType(vetImmagini(idx), String).ToUpper(), icoManual.Images.IndexOfKey(CType(vetImmagini(idx), String).ToUpper()))
         Next
 
 
         actPath = My.Computer.FileSystem.CombinePath(Environment.SystemDirectory, "shell32.dll")
 
-        ' After the loop idx equals vetImmagini.Length, 12, so the shell icons take indexes 12 to
-        ' 15.
+        ' After the loop idx equals vetImmagini.Length, 12, so the shell icons are added under the
+        ' keys 12 to 15, and their indexes follow the icons added before.
         icoManual.Images.Add(idx, ReturnIcon(actPath, 3, True).ToBitmap) 'mi costruisco l'icona della cartella
-        IndiceImmagine.Add(".folder", idx)
+        IndiceImmagine.Add(".folder", icoManual.Images.IndexOfKey(idx))
         icoManual.Images.Add(idx + 1, ReturnIcon(actPath, 4, True).ToBitmap) 'mi costruisco l'icona delle cartelle aperte
-        IndiceImmagine.Add(".openfolder", idx + 1)
+        IndiceImmagine.Add(".openfolder", icoManual.Images.IndexOfKey(idx + 1))
         icoManual.Images.Add(idx + 2, ReturnIcon(actPath, 266, True).ToBitmap) 'mi costruisco l'icona di documento generico
-        IndiceImmagine.Add(".page", idx + 2)
+        IndiceImmagine.Add(".page", icoManual.Images.IndexOfKey(idx + 2))
         icoManual.Images.Add(idx + 3, ReturnIcon(actPath, 49, True).ToBitmap) 'mi costruisco l'icona del documento vuoto
-        IndiceImmagine.Add(".empty", idx + 3)
+        IndiceImmagine.Add(".empty", icoManual.Images.IndexOfKey(idx + 3))
         InvTree.StateImageList = icoManual
 
         On Error GoTo 0
-        Return True
+        Return ritorno
 
     End Function
 
@@ -402,23 +402,23 @@ Public Class MettiTimbro
             ColonnaSelezionata = hit.Column
         End If
 
-        ' Clicks outside a cell leave the preview unchanged.
-        If ItemSelezionato Is Nothing Then Return
+        ' Clicks outside a cell, or on a folder, leave the preview unchanged.
+        If ItemSelezionato Is Nothing OrElse CStr(ItemSelezionato.Tag).StartsWith("FOLDER$") Then Return
 
         'qui devo mostrare l'anteprima dell'oggetto selezionato
         'devo quindi scoprire qual'é il file selezionato e nel caso si tratti della colonna relativa al disegno mostro l'anteprima della tavola
         Dim nomeFile As String
-        ' The column 0 text is the ListaFileCad key for this node.
-        nomeFile = ListaFileCad(ItemSelezionato(0)).ToString
+        ' The node's own path follows "CAD$" in its Tag.
+        nomeFile = Mid(CStr(ItemSelezionato.Tag), 5)
 
 
         'Devo visualizzare la tavola solo se ho cliccato sulla colonna dell'idw
 
         If ColonnaSelezionata.AbsoluteIndex = 1 Then
             Dim extension As String
-            extension = System.IO.Path.GetExtension(ListaFileCad(ItemSelezionato(0)).ToString)
-            If System.IO.File.Exists(ListaFileCad(ItemSelezionato(0)).ToString.Replace(extension, ".idw")) Then
-                nomeFile = ListaFileCad(ItemSelezionato(0)).ToString.Replace(extension, ".idw")
+            extension = System.IO.Path.GetExtension(nomeFile)
+            If System.IO.File.Exists(nomeFile.Replace(extension, ".idw")) Then
+                nomeFile = nomeFile.Replace(extension, ".idw")
             End If
         End If
 
@@ -455,6 +455,8 @@ Public Class MettiTimbro
         ' Squeeze shrinks a larger thumbnail to fit and shows a smaller one at its own size.
         PictureEdit1.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
         PictureEdit1.Image = thumbNailPic
+        InvDoc.Close()
+        InvApp.Close()
 
     End Sub
 
@@ -479,9 +481,12 @@ Public Class MettiTimbro
                 Code = vettoreTmp(0)
 
                 'qui devo gestire l'eccezione del disegno cioé mi interessa solo il disegno
-                estensione = System.IO.Path.GetExtension(ListaFileCad(opCerca))
-                Dim nomeICad As String
-                nomeICad = ListaFileCad(opCerca).Replace(estensione, ".idw")
+                ' The model's own path follows "CAD$" in the Tag. A folder has no drawing.
+                Dim nomeICad As String = ""
+                If Code = "CAD" Then
+                    estensione = System.IO.Path.GetExtension(Mid(cartella, 5))
+                    nomeICad = Mid(cartella, 5).Replace(estensione, ".idw")
+                End If
 
                 ' Checked items without a drawing are skipped silently.
                 If System.IO.File.Exists(nomeICad) Then
@@ -686,7 +691,7 @@ Public Class MettiTimbro
 
         Dim oCol As DevExpress.XtraTreeList.Columns.TreeListColumn
 
-        oCol = InvTree.Columns.Item("Tavola")
+        oCol = InvTree.Columns.Item(1)
         oCol.ColumnEdit = riCheckEdit
 
         NomeFile = ""
@@ -784,9 +789,9 @@ Public Class MettiTimbro
         Dim item As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
         If item Is Nothing Then Return
 
-        ' Only the tree and the preview are cleared. ListaFileCad keeps its entries, so a name
-        ' loaded before still resolves to its first path.
+        ' The tree, its name table and the preview are cleared.
         InvTree.Nodes.Clear()
+        ListaFileCad.Clear()
         PictureEdit1.Image = Nothing
     End Sub
 
@@ -833,9 +838,9 @@ Public Class MettiTimbro
 
             If TypeOf oDrawing Is DrawingDocument Then
                 oOptions.Value("Publish_Mode") = DWFPublishModeEnum.kCustomDWFPublish
-                ' With all-sheets publishing off, only the sheets listed under "Sheets" are
-                ' published: "Sheet:1" with its 3D model and "Sheet3:3" without.
-                oOptions.Value("Publish_All_Sheets") = 0
+                ' Every sheet of the drawing is published. The sheets listed under "Sheets" count
+                ' only with Publish_All_Sheets at 0.
+                oOptions.Value("Publish_All_Sheets") = 1
 
                 Dim oDWFSheetsAsMap As NameValueMap
                 oDWFSheetsAsMap = invApp.TransientObjects.CreateNameValueMap
@@ -860,8 +865,9 @@ Public Class MettiTimbro
 
         oDataMedium.FileName = strFilename
 
-        ' The drawing stays open in Inventor after the copy is written.
+        ' The drawing is closed unsaved once the copy is written, as the other converters do.
         oAddIn.SaveCopyAs(oDrawing, oContext, oOptions, oDataMedium)
+        oDrawing.Close(True)
 
     End Sub
 

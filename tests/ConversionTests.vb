@@ -1,3 +1,4 @@
+Imports System.IO.Compression
 Imports DevExpress.XtraTreeList
 Imports DevExpress.XtraTreeList.Nodes
 
@@ -148,17 +149,26 @@ Public Class ConversionTests
                    Ui.Click(view.InvTree, PointOf(view.InvTree, outer, 0, HitInfoType.NodeCheckBox))
                    Assert.False(outer.Checked)
                    Assert.False(inner.Checked)
-                   Assert.Equal(2, view.totCheckedIdw)
+                   Assert.Equal(1, view.totCheckedIdw)
                    Ui.Click(view.InvTree, PointOf(view.InvTree, top, 0, HitInfoType.NodeCheckBox))
                    Assert.False(top.Checked)
-                   Assert.Equal(2, view.totCheckedIdw)
+                   Assert.Equal(1, view.totCheckedIdw)
                End Sub)
     End Sub
+
+    ''' <summary>The sheets a DWF or DWFx placeholder of the Inventor stand-in names.</summary>
+    Private Function PublishedSheets(dwf As String) As String
+        Using zip = ZipFile.OpenRead(dwf), r As New StreamReader(zip.GetEntry("drawing.txt").Open())
+            Return r.ReadToEnd().Split({"sheets: "}, StringSplitOptions.None)(1)
+        End Using
+    End Function
 
     <Fact>
     Public Sub ConvertWritesOneFileOfEachFormatPerTickedDrawing()
         Dim folder = NewFolder("c5")
-        LoadAssembly(Machine(folder))
+        Dim asm = Machine(folder)
+        Doc(Path.Combine(folder, "sub.idw"), Description("Drawing of sub.iam"), "Sheet=Sheet:1|420|active", "View=sub.iam|20|200", "Sheet=Parts:2|420", "View=part2.ipt|20|100")
+        LoadAssembly(asm)
         For Each item In {"iIDW_PDF:.pdf", "iIDW_DXF:.dxf", "iIDW_DWG:.dwg", "iIDW_DWF:.dwf", "iIDW_DWFx:.dwfx"}
             Dim parts = item.Split(":"c)
             Ui.Run(Sub() CType(Member(f, parts(0)), DevExpress.XtraBars.BarButtonItem).PerformClick())
@@ -168,6 +178,66 @@ Public Class ConversionTests
         Next
         Assert.StartsWith("%PDF", File.ReadAllText(Path.Combine(folder, "part1.pdf")))
         Assert.Empty(Ui.Messages)
+        ' Every sheet of a drawing is published, whatever its name.
+        For Each ext In {".dwf", ".dwfx"}
+            Assert.Equal("Sheet:1, Parts:2", PublishedSheets(Path.Combine(folder, "sub" & ext)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AFailedDrawingStopsTheWholeConversion()
+        Dim folder = NewFolder("c5-failed")
+        Machine(folder)
+        File.WriteAllText(Path.Combine(folder, "part2.idw"), "not a drawing")
+        Doc(Path.Combine(folder, "top.iam"), Description("Top"), "BOMRow=sub.iam|Normal", "BOMRow=part1.ipt|Normal")
+        LoadAssembly(Path.Combine(folder, "top.iam"))
+        Ui.Run(Sub() f.iIDW_PDF.PerformClick())
+        Assert.Equal({"Conversion aborted: Inventor stopped responding."}, Ui.Messages)
+        Assert.True(File.Exists(Path.Combine(folder, "sub.pdf")))
+        Assert.False(File.Exists(Path.Combine(folder, "part1.pdf")))
+    End Sub
+
+    ''' <summary>Turns on the title-block swap from the drawing given, saving the drawings swapped.</summary>
+    Private Sub SwapFrom(source As String)
+        view.chkSostiuisciCart.Checked = True
+        view.chkSaveNewCart.Checked = True
+        view.ButtonEdit1.Text = source
+    End Sub
+
+    <Fact>
+    Public Sub TitleBlockSwapReachesEveryTickedDrawingOrSavesNone()
+        Dim folder = NewFolder("c8")
+        LoadAssembly(Machine(folder))
+        Dim source = Path.Combine(folder, "new.idw")
+        Doc(source, "TitleBlockDefinition=NEW", "BorderDefinition=NEW BORDER", "Sheet=Sheet:1|420|active", "TitleBlock=NEW", "Border=NEW BORDER")
+        Try
+            ' Elabora after a conversion swaps the drawings that conversion handled as well.
+            Ui.Run(Sub()
+                       f.iIDW_PDF.PerformClick()
+                       SwapFrom(source)
+                       view.btnSostituisciCart.PerformClick()
+                   End Sub)
+            For Each name In {"part1.idw", "sub.idw"}
+                Assert.Contains("TitleBlock=NEW", File.ReadAllLines(Path.Combine(folder, name)))
+            Next
+
+            ' A source with no border stops the conversion, and no drawing is saved half swapped.
+            Dim broken = Path.Combine(folder, "noborder.idw")
+            Doc(broken, "TitleBlockDefinition=OTHER", "Sheet=Sheet:1|420|active", "TitleBlock=OTHER")
+            Dim before = File.ReadAllText(Path.Combine(folder, "part1.idw"))
+            Ui.Run(Sub()
+                       SwapFrom(broken)
+                       f.iIDW_DXF.PerformClick()
+                   End Sub)
+            Assert.Equal({"Conversion aborted: Inventor stopped responding."}, Ui.Messages)
+            Assert.Equal(before, File.ReadAllText(Path.Combine(folder, "part1.idw")))
+        Finally
+            Ui.Run(Sub()
+                       view.chkSostiuisciCart.Checked = False
+                       view.chkSaveNewCart.Checked = False
+                       view.ButtonEdit1.Text = ""
+                   End Sub)
+        End Try
     End Sub
 
     <Fact>

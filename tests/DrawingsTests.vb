@@ -25,11 +25,11 @@ Public Class DrawingsTests
         File.WriteAllBytes(Path.Combine(folder, "b.pdf"), New Byte(3999999) {})
         File.WriteAllText(Path.Combine(folder, "a.dxf"), "dxf")
         Dim xls = Path.Combine(folder, "RDA.xls")
-        Workbook(xls, Sheet("Foglio DC", "NUMORD;Riga;FORNIT.;File PDF;File DXF;Note;Note;;Dopo",
-                            "7;1;ACME;" & Path.Combine(folder, "a.pdf") & ";" & Path.Combine(folder, "a.dxf") & ";n;m",
-                            "7;2;ACME;" & Path.Combine(folder, "b.pdf") & ";;n;m",
-                            "7;3;ACME;" & Path.Combine(folder, "lost.pdf") & ";;n;m",
-                            ";4;ACME;;;n;m"),
+        Workbook(xls, Sheet("Foglio DC", "NUMORD;Riga;FORNIT.;File PDF;File DXF;Note;Note;Note;;Dopo",
+                            "7;1;ACME;" & Path.Combine(folder, "a.pdf") & ";" & Path.Combine(folder, "a.dxf") & ";n;m;o",
+                            "7;2;ACME;" & Path.Combine(folder, "b.pdf") & ";;n;m;o",
+                            "7;3;ACME;" & Path.Combine(folder, "lost.pdf") & ";;n;m;o",
+                            ";4;ACME;;;n;m;o"),
                  Sheet("sp", "NUMORD;Riga;File PDF;File DXF;Peso", "8;1;;;10"))
         Return xls
     End Function
@@ -60,15 +60,18 @@ Public Class DrawingsTests
         CType(Member(f.BarEditItem1, "combo"), ComboBox).SelectedItem = name
     End Sub
 
+    Private Function EditableColumns() As IEnumerable(Of String)
+        Return Grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) Not c.ReadOnly).Select(Function(c) c.HeaderText)
+    End Function
+
     <Fact>
     Public Sub OpenOrderShowsTheSheetWithItsEditableColumns()
         Open(Order("d1"))
         Ui.Run(Sub()
                    Dim t = Table()
-                   Assert.Equal({"NUMORD", "Riga", "FORNIT.", "File PDF", "File DXF", "Note", "Note_1"}, t.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+                   Assert.Equal({"NUMORD", "Riga", "FORNIT.", "File PDF", "File DXF", "Note", "Note_1", "Note_1_1"}, t.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
                    Assert.Equal({"1", "2", "3"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Riga"))))
-                   Dim editable = Grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) Not c.ReadOnly).Select(Function(c) c.HeaderText)
-                   Assert.Equal({"FORNIT.", "File PDF", "File DXF"}, editable)
+                   Assert.Equal({"FORNIT.", "File PDF", "File DXF"}, EditableColumns())
                    Assert.Equal({0}, CType(Member(view, "gridView1"), DevExpress.XtraGrid.Views.Grid.GridView).GetSelectedRows())
                    Assert.Equal("dc", f.BarEditItem1.EditValue)
                    Assert.True(f.iOpenPdf.Enabled AndAlso f.iPrint.Enabled AndAlso f.iMail.Enabled)
@@ -97,6 +100,7 @@ Public Class DrawingsTests
                    ChooseSheet("sp")
                    Assert.Equal({"NUMORD", "Riga", "File PDF", "File DXF", "Peso"}, Table().Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
                    Assert.Equal("sp", f.BarEditItem1.EditValue)
+                   Assert.Equal({"File PDF", "File DXF"}, EditableColumns())
                    Grid.Columns("Peso").Width = 77
                    Press(CellPoint("Peso", -1, 5), CellPoint("NUMORD", -1, 5))
                    Assert.Equal(0, Grid.Columns("Peso").DisplayIndex)

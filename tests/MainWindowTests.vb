@@ -135,6 +135,22 @@ Public Class MainWindowTests
         Assert.StartsWith("Free Trial has been Reset.", Ui.Messages(1))
     End Sub
 
+    ''' <summary>The program for a document type, as the conversion view's ribbon looks it up: none without an open command.</summary>
+    <Fact>
+    Public Sub ProgramOfADocumentTypeIsEmptyWhenTheRegistryNamesNone()
+        Using key = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(".todotnodefault")
+        End Using
+        Assert.Equal("", ToDoT.Form1.getApplicationForExtension("pdf"))
+        Assert.Equal("", ToDoT.Form1.getApplicationForExtension(".todotnodefault"))
+        Using key = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("todotfile\Shell\Open\Command")
+            key.SetValue("", """/opt/viewer"" ""%1""")
+        End Using
+        Using key = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(".todot")
+            key.SetValue("", "todotfile")
+        End Using
+        Assert.Equal("""/opt/viewer""", ToDoT.Form1.getApplicationForExtension("todot"))
+    End Sub
+
     <Fact>
     Public Sub ExitClosesTheWindow()
         Assert.True(Ui.ExitKeepingOpen())

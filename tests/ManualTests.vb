@@ -90,6 +90,7 @@ Public Class ManualTests
                    Dim machine = view.InvTree.Nodes(0)
                    Dim sheets = view.CopTree.Nodes(0).Nodes
                    Assert.Equal(DragDropEffects.None, Drop(machine.Nodes(0), Nothing))
+                   Assert.Equal(DragDropEffects.None, Drop(view.CopTree.Nodes(0), Nothing))
                    Drop(machine, Nothing)
                    Assert.Empty(view.TreeList2.Nodes)
 
@@ -188,6 +189,25 @@ Public Class ManualTests
     End Sub
 
     <Fact>
+    Public Sub ModelAtTheRootOfAProjectIsGeneratedWithoutCoverIntoItsOwnManual()
+        ' A manual generated before, from another folder's template.
+        Dim before = Load("m10c-before")
+        Build()
+        Ui.Run(Sub() f.iCreateManual.PerformClick())
+        Dim folder = Load("m10c")
+        Dim xml = Path.Combine(folder, "radice.xml")
+        File.WriteAllText(xml, "<Manuale><AlberoInventor><nodo>" & Path.Combine(folder, "machine.iam") & "</nodo></AlberoInventor><AlberoExcel><nodo>" & Path.Combine(folder, "template.xlsx") &
+                          "</nodo></AlberoExcel><Struttura><nodo id=""0"" Parentid=""-1"" tag=""CAD"" imageindex=""0"" checked=""True"" expanded=""True""><cell>sub.iam</cell></nodo></Struttura></Manuale>")
+        Ui.ExpectMessage(DialogResult.No)
+        Ui.ExpectPath(xml)
+        Ui.Run(Sub() f.iOpen.PerformClick())
+        Ui.Run(Sub() f.iCreateManual.PerformClick())
+        Assert.Equal({"Il progetto corrente è stato modificato. Vuoi salvare le modifiche?"}, Ui.Messages)
+        Assert.True(File.Exists(Path.Combine(folder, "sub_0.jpg")))
+        Assert.True(File.Exists(Path.Combine(folder, "Manuale_ID_progetto.xls")))
+    End Sub
+
+    <Fact>
     Public Sub NewProjectAsksToSaveAnEditedOne()
         Load("m1")
         Build()
@@ -195,6 +215,22 @@ Public Class ManualTests
         Ui.Run(Sub() f.iNew.PerformClick())
         Assert.Equal("Il progetto corrente è stato modificato. Vuoi salvare le modifiche?", Ui.Messages.Single)
         Ui.Run(Sub() Assert.NotEmpty(view.TreeList2.Nodes))
+
+        ' Yes, then the save dialog cancelled, keeps the project: New clears nothing, Open asks for no file.
+        Ui.ExpectMessage(DialogResult.Yes)
+        Ui.ExpectPath(Nothing)
+        Ui.Run(Sub() f.iNew.PerformClick())
+        Ui.Run(Sub() Assert.NotEmpty(view.TreeList2.Nodes))
+        Dim asked As Boolean
+        Ui.ExpectMessage(DialogResult.Yes)
+        Ui.ExpectPath(Nothing)
+        Ui.Expect(Function(d)
+                      asked = True
+                      Return Ui.Close(d, DialogResult.Cancel)
+                  End Function)
+        Ui.Run(Sub() f.iOpen.PerformClick())
+        Ui.Reset()
+        Assert.False(asked)
 
         Ui.ExpectMessage(DialogResult.No)
         Ui.Run(Sub() f.iNew.PerformClick())
@@ -286,6 +322,11 @@ Public Class ManualTests
     Public Sub GenerateWithoutExcelWritesTheDataFolder()
         Dim folder = Load("m10b")
         Build()
+        ' The drawing's sheet with the assembly is the one published, whatever its name; a drawing
+        ' with no such sheet gives no picture.
+        Doc(Path.Combine(folder, "sub.idw"), "Sheet=Distinta|420|active", "View=part2.ipt|20|100", "PartsList=ELEMENTO;QTÀ;NUMERO PARTE;DESCRIZIONE",
+            "PartsListRow=1;1;P-002;Pin", "PartsListRow=2;4;P-003;Screw", "Sheet=Assieme|420", "View=sub.iam|20|200", "TitleBlock=ISO")
+        Drawing(Path.Combine(folder, "machine.idw"), "part1.ipt")
         Settings(True, "dati")
         Try
             Ui.Run(Sub() f.iCreateManual.PerformClick())
@@ -298,5 +339,9 @@ Public Class ManualTests
         Assert.Contains("sub.iam;" & Path.Combine(folder, "sub.iam"), File.ReadAllLines(Path.Combine(dest, "ListaCodici.csv")))
         Assert.Equal({"ELEMENTO;QTÀ;NUMERO PARTE;DESCRIZIONE", "1;1;P-002;Pin", "2;4;P-003;Screw"}, File.ReadAllLines(Path.Combine(dest, "sub.iam.csv")))
         Assert.True(File.Exists(Path.Combine(dest, "sub_0.jpg")))
+        Using zip = ZipFile.OpenRead(Path.Combine(folder, "sub.dwfx")), r As New StreamReader(zip.GetEntry("drawing.txt").Open())
+            Assert.EndsWith("sheets: Assieme", r.ReadToEnd())
+        End Using
+        Assert.False(File.Exists(Path.Combine(dest, "machine_0.jpg")))
     End Sub
 End Class

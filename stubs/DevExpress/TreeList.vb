@@ -529,10 +529,10 @@ Namespace DevExpress.XtraTreeList.Columns
             MyBase.Add(c)
             Return c
         End Function
-        ''' <summary>The first column whose Caption (or FieldName) is the given text, or Nothing.</summary>
+        ''' <summary>The first column whose FieldName is the given text, or Nothing; a caption is not a field name.</summary>
         Default Public Overloads ReadOnly Property Item(name As String) As TreeListColumn
             Get
-                Return Me.FirstOrDefault(Function(c) c.Caption = name OrElse c.FieldName = name)
+                Return Me.FirstOrDefault(Function(c) c.FieldName = name)
             End Get
         End Property
         Default Public Overloads ReadOnly Property Item(index As Integer) As TreeListColumn

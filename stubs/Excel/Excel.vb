@@ -31,6 +31,10 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ActiveWorkbook.ActiveSheet
             End Get
         End Property
+        ''' <summary>Ends the application: its workbooks still open are closed.</summary>
+        Public Sub Quit()
+            Workbooks.Close()
+        End Sub
     End Class
 
     Public Class Workbooks

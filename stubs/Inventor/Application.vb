@@ -106,8 +106,9 @@ Namespace Inventor
             Export(Me, fileName)
         End Sub
 
-        Friend Shared Sub Export(doc As Document, fileName As String)
-            Dim sheets = String.Join(", ", doc.Data.Sheets.Select(Function(s) s.Name))
+        ''' <summary>Writes the placeholder of the file's kind; only the sheets named in published, when given.</summary>
+        Friend Shared Sub Export(doc As Document, fileName As String, Optional published As List(Of String) = Nothing)
+            Dim sheets = String.Join(", ", doc.Data.Sheets.Where(Function(s) published Is Nothing OrElse published.Contains(s.Name)).Select(Function(s) s.Name))
             Dim text = "Drawing " & doc.FullFileName & " - sheets: " & sheets
             Select Case Path.GetExtension(fileName).ToLowerInvariant
                 Case ".idw"
@@ -513,6 +514,11 @@ Namespace Inventor
                 Return map.Count
             End Get
         End Property
+        Friend ReadOnly Property Values As IEnumerable(Of Object)
+            Get
+                Return map.Values
+            End Get
+        End Property
     End Class
 
     Public Class TranslationContext
@@ -566,8 +572,12 @@ Namespace Inventor
         Public Function HasSaveCopyAsOptions(sourceObject As Object, context As TranslationContext, options As NameValueMap) As Boolean
             Return True
         End Function
+        ''' <summary>With Publish_All_Sheets at 0, only the sheets named in the Sheets map are published.</summary>
         Public Sub SaveCopyAs(sourceObject As Object, context As TranslationContext, options As NameValueMap, targetData As DataMedium)
-            DrawingDocument.Export(DirectCast(sourceObject, Document), targetData.FileName)
+            Dim listed = TryCast(options.Value("Sheets"), NameValueMap)
+            Dim published As List(Of String) = Nothing
+            If listed IsNot Nothing AndAlso Equals(options.Value("Publish_All_Sheets"), 0) Then published = listed.Values.Select(Function(m) CStr(DirectCast(m, NameValueMap).Value("Name"))).ToList()
+            DrawingDocument.Export(DirectCast(sourceObject, Document), targetData.FileName, published)
         End Sub
     End Class
 

@@ -6,6 +6,7 @@
 #include <string.h>
 
 extern int GdipCreateBitmapFromScan0(int width, int height, int stride, int format, void *scan0, void **bitmap);
+extern int GdipDisposeImage(void *image);
 #define PIXEL_FORMAT_32BPP_ARGB 0x26200A
 
 static void *blank_icon(int size)
@@ -57,6 +58,12 @@ int SHGetSpecialFolderPathA(int hwnd, char *path, int csidl, int create)
 unsigned int GetSystemDirectoryA(char *buffer, unsigned int size)
 {
     return (unsigned int)copy_folder(buffer, size, "/usr/lib");
+}
+
+/* user32 DestroyIcon: an icon made here is a libgdiplus bitmap, which is freed. */
+int DestroyIcon(void *icon)
+{
+    return icon != 0 && GdipDisposeImage(icon) == 0;
 }
 
 /* user32 SetFocus: there are no native windows to focus. */
