@@ -255,7 +255,7 @@ Public Class GestioneDisegni
         Next
         'Close connection
         wkb.close
-
+        xlApp.Quit()
         xlApp = Nothing
 
         gridControl.DataSource = xlsDataTable

@@ -64,6 +64,13 @@ Public Module Cad
         Return New KeyValuePair(Of String, String())(name, rows)
     End Function
 
+    ''' <summary>The sheets a DWF or DWFx placeholder of the Inventor stand-in names.</summary>
+    Public Function PublishedSheets(dwf As String) As String
+        Using zip = IO.Compression.ZipFile.OpenRead(dwf), r As New StreamReader(zip.GetEntry("drawing.txt").Open())
+            Return r.ReadToEnd().Split({"sheets: "}, StringSplitOptions.None)(1)
+        End Using
+    End Function
+
     ''' <summary>A private member of an object of the program (a field, or a property).</summary>
     Public Function Member(o As Object, name As String) As Object
         Dim t = o.GetType

@@ -1,4 +1,3 @@
-Imports System.IO.Compression
 Imports DevExpress.XtraTreeList
 Imports DevExpress.XtraTreeList.Nodes
 
@@ -155,13 +154,6 @@ Public Class ConversionTests
                    Assert.Equal(1, view.totCheckedIdw)
                End Sub)
     End Sub
-
-    ''' <summary>The sheets a DWF or DWFx placeholder of the Inventor stand-in names.</summary>
-    Private Function PublishedSheets(dwf As String) As String
-        Using zip = ZipFile.OpenRead(dwf), r As New StreamReader(zip.GetEntry("drawing.txt").Open())
-            Return r.ReadToEnd().Split({"sheets: "}, StringSplitOptions.None)(1)
-        End Using
-    End Function
 
     <Fact>
     Public Sub ConvertWritesOneFileOfEachFormatPerTickedDrawing()

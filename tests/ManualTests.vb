@@ -339,9 +339,7 @@ Public Class ManualTests
         Assert.Contains("sub.iam;" & Path.Combine(folder, "sub.iam"), File.ReadAllLines(Path.Combine(dest, "ListaCodici.csv")))
         Assert.Equal({"ELEMENTO;QTÀ;NUMERO PARTE;DESCRIZIONE", "1;1;P-002;Pin", "2;4;P-003;Screw"}, File.ReadAllLines(Path.Combine(dest, "sub.iam.csv")))
         Assert.True(File.Exists(Path.Combine(dest, "sub_0.jpg")))
-        Using zip = ZipFile.OpenRead(Path.Combine(folder, "sub.dwfx")), r As New StreamReader(zip.GetEntry("drawing.txt").Open())
-            Assert.EndsWith("sheets: Assieme", r.ReadToEnd())
-        End Using
+        Assert.Equal("Assieme", PublishedSheets(Path.Combine(folder, "sub.dwfx")))
         Assert.False(File.Exists(Path.Combine(dest, "machine_0.jpg")))
     End Sub
 End Class
