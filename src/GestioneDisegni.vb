@@ -319,22 +319,9 @@ Public Class GestioneDisegni
         gridControl.DataSource = Nothing
         gridView1.Columns.Clear()
 
-        ' Restoring needs the new columns to exist, hence the load and ForceInitialize before
-        ' RestoreLayoutFromXml. The sheet is loaded as a file is, with its read-only columns and
-        ' browse buttons.
+        ' The sheet is loaded as a file is: its read-only columns and browse buttons are set, and
+        ' its own layout is restored once the new columns exist.
         CaricaFileExcel(NomeFoglio)
-        With gridControl
-            .ForceInitialize()
-        End With
-        If NomeFoglio = "sp" Then
-            If File.Exists(fileNameSp) Then
-                gridControl.MainView.RestoreLayoutFromXml(fileNameSp)
-            End If
-        Else
-            If File.Exists(fileNameDc) Then
-                gridControl.MainView.RestoreLayoutFromXml(fileNameDc)
-            End If
-        End If
       
     End Sub
     Public Sub CercaPercorsi()

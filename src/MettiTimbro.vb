@@ -467,14 +467,12 @@ Public Class MettiTimbro
     Private Sub ScorriNodi(ByVal Node As DevExpress.XtraTreeList.Nodes.TreeListNodes, ByVal tipoConversione As String)
         Dim singleNode As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim cartella As String
-        Dim opCerca As String
         Dim Code As String
         Dim estensione As String
         For Each singleNode In Node
             If singleNode.Checked Then
                 'Se lo stato del nodo è Checked allora posso effettuare la conversione
 
-                opCerca = CType((singleNode(0)), String)
                 cartella = CType(singleNode.Tag, String)
                 Dim vettoreTmp() As String
                 vettoreTmp = cartella.Split(CChar("$"))
