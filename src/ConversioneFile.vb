@@ -222,8 +222,6 @@ Public Class ConversioneFile
         invApp = Nothing
 
         ''''''''''''''''''''''''''''''''''''''''''''''''
-        With Form1
-        End With
     End Sub
     ''' <summary>
     ''' Loads one model as a new root node, with its bill of materials below it when it is an
@@ -388,8 +386,6 @@ Public Class ConversioneFile
         invApp = Nothing
 
         ''''''''''''''''''''''''''''''''''''''''''''''''
-        With Form1
-        End With
 
     End Sub
     ''' <summary>
@@ -864,8 +860,6 @@ Public Class ConversioneFile
             If nodoFiglio.Checked <> e.Node.Checked Then totCheckedIdw += If(e.Node.Checked, 1, -1)
             nodoFiglio.Checked = e.Node.Checked
         Next
-        With Form1
-        End With
     End Sub
     Private Sub InvTree_BeforeCheckNode(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.CheckNodeEventArgs) Handles InvTree.BeforeCheckNode
         ' Nodes tagged $NOIDW cannot be checked by the user. These are models without a drawing,
@@ -1601,8 +1595,6 @@ trapError:
         ListaFileCad.Clear()
         totCheckedIdw = 0
         totIdw = 0
-        With Form1
-        End With
         PictureEdit1.Image = Nothing
     End Sub
     Private Sub convertiInDWFx(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
