@@ -748,7 +748,7 @@ Public Class ConversioneFile
     ''' server, so every BOM row and every scanned drawing costs one more open.
     ''' </summary>
     Public Function GetInventorPropertyValue(ByVal docFullName As String, ByVal listaProp As Object) As Object
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Now)
         ' Start Apprentice Server
         Dim invApp As Inventor.ApprenticeServerComponent = New Inventor.ApprenticeServerComponent
         Dim oDoc As Inventor.ApprenticeServerDocument
@@ -968,7 +968,7 @@ Public Class ConversioneFile
             PictureEdit1.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
             PictureEdit1.Image = immagine
         Catch ex As System.Exception
-            ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & ex.Message & " " & Now)
+            ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & ex.Message & " " & Now)
         End Try
     End Sub
     Private Sub ScorriNodi(ByVal Node As DevExpress.XtraTreeList.Nodes.TreeListNodes, ByVal tipoConversione As String, ByVal InvApp As Inventor.Application, ByVal oSourceDoc As Inventor.DrawingDocument, ByRef conversioneOk As Boolean)
@@ -976,7 +976,7 @@ Public Class ConversioneFile
         'nuovi eventi sostituzione cartiglio
         '--------------------------------------------------
         My.Application.Log.WriteEntry("Scorri i nodi " & Now, System.Diagnostics.TraceEventType.Information)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Now)
         '--------------------------------------------------
         Dim nodo As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim estensione As String
@@ -1097,10 +1097,10 @@ Public Class ConversioneFile
         ' Removing the dump file marks the run as complete, so the next ControlloSilentMode
         ' records a fresh value instead of restoring this one.
         If System.IO.File.Exists(My.Computer.FileSystem.CombinePath(System.IO.Path.GetTempPath, "todotlog\todot_dump.tmp")) Then System.IO.File.Delete(My.Computer.FileSystem.CombinePath(System.IO.Path.GetTempPath, "todotlog\todot_dump.tmp"))
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " fine conversione " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " fine conversione " & Now)
     End Sub
     Private Sub convertiInDWG(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
         Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
@@ -1155,7 +1155,7 @@ trapError:
         esecuzioneOk = False
     End Sub
     Private Sub convertiInADWG(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
         Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
@@ -1209,7 +1209,7 @@ trapError:
     End Sub
     Private Sub convertiInPDF(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
         My.Application.Log.WriteEntry("Converti in pdf " & Now, TraceEventType.Information)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
         Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
@@ -1261,7 +1261,7 @@ trapError:
         esecuzioneOk = False
     End Sub
     Private Sub convertiInDXF(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
         Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
@@ -1598,7 +1598,7 @@ trapError:
         PictureEdit1.Image = Nothing
     End Sub
     Private Sub convertiInDWFx(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
         Dim sFileName As String = ""
@@ -1678,7 +1678,7 @@ trapError:
         esecuzioneOk = False
     End Sub
     Private Sub convertiInDWF(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & nomeFile & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
 
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
@@ -1973,13 +1973,13 @@ trapError:
     ''' message, whatever the open failed on.
     ''' </summary>
     Public Function FileValido(ByVal fullFileName As String, ByRef errMsg As String) As Boolean
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & fullFileName & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & fullFileName & " " & Now)
         Dim invApp As Inventor.ApprenticeServerComponent = New Inventor.ApprenticeServerComponent
         Dim invAssembly As Inventor.ApprenticeServerDocument = Nothing
         Try
             invAssembly = invApp.Open(fullFileName)
         Catch ex As System.Exception
-            ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " open file " & fullFileName & " " & ex.Message & " " & Now)
+            ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " open file " & fullFileName & " " & ex.Message & " " & Now)
         End Try
         If invAssembly Is Nothing Then
             errMsg = msgImpossibleLoadFile & " " & vbCrLf & fullFileName & vbCrLf & msgFileNewerVersionThanActiveInventor
@@ -2029,7 +2029,7 @@ trapError:
     End Sub
 
     Public Sub ControlloSilentMode(ByVal invapp As Inventor.Application)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Now)
         Dim dmpfullname As String
         dmpfullname = My.Computer.FileSystem.CombinePath(System.IO.Path.GetTempPath, "todotlog\todot_dump.tmp")
         ' The dump file holds the SilentOperation value found before a run, and it is deleted only
@@ -2070,7 +2070,7 @@ trapError:
     ''' A.iam appears as A.
     ''' </summary>
     Public Sub AddDrawingReferencedDocuments(ByVal idwFullFileName As String, ByVal nodo As DevExpress.XtraTreeList.Nodes.TreeListNode)
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Now)
         ' Start Apprentice Server
         Dim invApp As Inventor.ApprenticeServerComponent = New Inventor.ApprenticeServerComponent
         Dim Document As Inventor.ApprenticeServerDocument
@@ -2165,12 +2165,12 @@ trapError:
     ''' and the field is reset either way.
     ''' </summary>
     Public Sub chiudiPrimoDisegno()
-        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & Now)
+        ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Now)
         If primoDisegno IsNot Nothing Then
             Try
                 primoDisegno.Close(True)
             Catch ex As System.Exception
-                ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name.ToString & " " & ex.Message & " " & Now)
+                ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & ex.Message & " " & Now)
             End Try
 
             primoDisegno = Nothing
