@@ -1102,16 +1102,13 @@ Public Class ConversioneFile
     Private Sub convertiInDWG(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
         ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
-        Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        nNomeFile = nomeFile
-        sFileName = ""
         ''''''''''''
-        sFileName = Replace(nNomeFile, ".idw", ".dwg")
+        sFileName = Replace(nomeFile, ".idw", ".dwg")
         If destFolder <> "" Then
             sFileName = Replace(sFileName, System.IO.Path.GetDirectoryName(sFileName), destFolder)
         End If
@@ -1157,16 +1154,13 @@ trapError:
     Private Sub convertiInADWG(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
         ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
-        Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        nNomeFile = nomeFile
-        sFileName = ""
         ''''''''''''
-        sFileName = Replace(nNomeFile, ".idw", ".dwg")
+        sFileName = Replace(nomeFile, ".idw", ".dwg")
         If destFolder <> "" Then
             sFileName = Replace(sFileName, System.IO.Path.GetDirectoryName(sFileName), destFolder)
         End If
@@ -1211,14 +1205,11 @@ trapError:
         My.Application.Log.WriteEntry("Converti in pdf " & Now, TraceEventType.Information)
         ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
-        Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
 
-        nNomeFile = nomeFile
-        sFileName = ""
         ''''''''''''
-        sFileName = Replace(nNomeFile, ".idw", ".pdf")
+        sFileName = Replace(nomeFile, ".idw", ".pdf")
         If destFolder <> "" Then
             sFileName = Replace(sFileName, System.IO.Path.GetDirectoryName(sFileName), destFolder)
         End If
@@ -1263,14 +1254,11 @@ trapError:
     Private Sub convertiInDXF(ByVal nomeFile As String, ByVal orCart As Inventor.DrawingDocument, ByVal inventorApp As Inventor.Application, ByRef esecuzioneOk As Boolean)
         ScriviNelLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & nomeFile & " " & Now)
         Dim sFileName As String
-        Dim nNomeFile As String
         Dim lcSilentOperation As Boolean
         Dim appDocument As Inventor.DrawingDocument
 
-        nNomeFile = nomeFile
-        sFileName = ""
         ''''''''''''
-        sFileName = Replace(nNomeFile, ".idw", ".dxf")
+        sFileName = Replace(nomeFile, ".idw", ".dxf")
         If destFolder <> "" Then
             sFileName = Replace(sFileName, System.IO.Path.GetDirectoryName(sFileName), destFolder)
         End If
@@ -1603,7 +1591,6 @@ trapError:
         Dim appDocument As Inventor.DrawingDocument
         Dim sFileName As String = ""
         Dim oTransGeom As Inventor.TranslatorAddIn
-        Dim oCustPubSettings As Inventor.NameValueMap
         Dim oContext As Inventor.TranslationContext
         Dim oOptions As Inventor.NameValueMap
         Dim oDataMedium As Inventor.DataMedium
@@ -1684,7 +1671,6 @@ trapError:
         Dim appDocument As Inventor.DrawingDocument
         Dim sFileName As String = ""
         Dim oTransGeom As Inventor.TranslatorAddIn
-        Dim oCustPubSettings As Inventor.NameValueMap
         Dim oContext As Inventor.TranslationContext
         Dim oOptions As Inventor.NameValueMap
         Dim oDataMedium As Inventor.DataMedium
