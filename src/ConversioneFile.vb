@@ -411,7 +411,6 @@ Public Class ConversioneFile
 
         icoConv.ImageSize = New Drawing.Size(16, 16)
         Dim exts() As String = ".doc,.docx,.xls,.xlsx,.pdf,.idw,.iam,.ipt,.ipn,.dwg,.dxf,.dwfx,.dwf".Split(","c)
-        Dim i As Integer = 0
         Dim imgIndex As Integer
         For imgIndex = 0 To exts.Length - 1
             Dim sImageLocation As String = Nothing
@@ -442,7 +441,6 @@ Public Class ConversioneFile
 
             icoConv.Images.Add(exts(imgIndex).ToUpper, ReturnIcon(strIconFileName(0), CInt(strIconFileName(1)), True).ToBitmap)
             IndiceImmagine.Add(exts(imgIndex).ToUpper, imgIndex)
-            i += 1
         Next
         icoConv.Images.Add(imgIndex, ReturnIcon(My.Computer.FileSystem.CombinePath(System.Environment.SystemDirectory, "shell32.dll"), 3, True).ToBitmap)
         IndiceImmagine.Add(".folder", imgIndex)
@@ -532,8 +530,7 @@ Public Class ConversioneFile
                 IndiceImmagine.Add(exts(imgIndex).ToUpper, i)
             Else
                 i += 1
-                Dim Icoutilities As New IconaPerFile
-                icoConv.Images.Add(exts(imgIndex).ToUpper, Icoutilities.GetIcon("pdf", True, False))
+                icoConv.Images.Add(exts(imgIndex).ToUpper, IconaPerFile.GetIcon("pdf", True, False))
                 IndiceImmagine.Add(exts(imgIndex).ToUpper, i)
             End If
         Next
@@ -559,7 +556,6 @@ Public Class ConversioneFile
         End If
         On Error GoTo 0
         icoConv = New ImageList
-        Dim icoConvEvo As IconaPerFile
         Dim bm As Image
 
         icoConv.ImageSize = New Drawing.Size(16, 16)
@@ -587,7 +583,6 @@ Public Class ConversioneFile
         ' the order of exts: .DOC is 5, .IDW is 10, .DWF is 17.
         For imgIndex As Integer = 0 To exts.Length - 1
             i += 1
-            icoConvEvo = New IconaPerFile
             bm = IconaPerFile.GetIcon(exts(imgIndex).Substring(1), True, False).ToBitmap
             icoConv.Images.Add(exts(imgIndex).ToUpper, bm)
             IndiceImmagine.Add(exts(imgIndex).ToUpper, i)
@@ -610,7 +605,6 @@ Public Class ConversioneFile
     Public Sub LoadBillOfMaterials(ByVal oParentDoc As Inventor.ApprenticeServerDocument, _
        ByVal Level As Long, ByVal parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode, ByVal oApprentice As Inventor.ApprenticeServerComponent)
         ScriviNelLog("LoadBillOfMaterials " & Now)
-        Dim iCount As Integer
         Dim oAsmDef As Inventor.AssemblyComponentDefinition
         Dim oBOM As Inventor.BOM
         Dim invAssembly As Inventor.ApprenticeServerDocument
@@ -626,7 +620,6 @@ Public Class ConversioneFile
         oBOM = oAsmDef.BOM
 
         ''''''''''''''''''''''''''''''''''''
-        iCount = 0
 
         ' Iterate through the BOMRows.
         Dim oBOMRow As Inventor.BOMRow
@@ -735,7 +728,6 @@ Public Class ConversioneFile
                         LoadBillOfMaterials(invAssembly, Level + 1, invTreeNode, oApprentice)
                     End If
                     invAssembly.Close()
-                    iCount += 1
                 End If
             Next
         End If
@@ -757,10 +749,8 @@ Public Class ConversioneFile
         Dim consDesignTrackingPropertySet As Inventor.PropertySet
         consDesignTrackingPropertySet = oDoc.PropertySets.Item("Design Tracking Properties")
         Dim aProperty As Inventor.Property
-        Dim listaProp2 As String
-        listaProp2 = listaProp.ToString
         Dim vetPrp() As String
-        vetPrp = listaProp2.Split(";"c)
+        vetPrp = listaProp.ToString.Split(";"c)
         Dim strPropertyName As String
         Dim prpValue As String = ""
         For Each strPropertyName In vetPrp
@@ -888,13 +878,11 @@ Public Class ConversioneFile
         Dim menu As DevExpress.XtraTreeList.Menu.TreeListMenu
         Dim menuItem1 As DevExpress.Utils.Menu.DXMenuItem
         Dim nodeIndex As Integer
-        Dim nodeID As Integer
         col = Nothing
         If hitinfo.HitInfoType = HitInfoType.Cell Then
             node = hitinfo.Node
-            ' Condition the node's index and ID
+            ' Condition the node's index
             nodeIndex = InvTree.GetNodeIndex(hitinfo.Node)
-            nodeID = hitinfo.Node.Id
             ' If the node has no longer exist, do nothing
             If nodeIndex = -1 Then Exit Sub
             col = hitinfo.Column
@@ -980,7 +968,6 @@ Public Class ConversioneFile
         '--------------------------------------------------
         Dim nodo As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim estensione As String
-        Dim fullFileNameCad As String
         Dim strNomeFile As String
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         If InvApp Is Nothing Then Exit Sub
@@ -991,8 +978,6 @@ Public Class ConversioneFile
         For Each nodo In Node
             If nodo.Checked Then
                 strNomeFile = nodo.Item(0)
-                fullFileNameCad = nodo.Tag
-                Dim cadFileName As String = fullFileNameCad.Split("$"c)(0)
                 ' The path comes from ListaFileCad through the column-0 text, not from the Tag,
                 ' with the model extension swapped for .idw. A node A.iam registered as
                 ' C:\Prj\A.iam resolves to C:\Prj\A.idw. Nodes that share a name resolve to the
@@ -1919,8 +1904,6 @@ trapError:
     ''' match.
     ''' </summary>
     Private Function FindInTree(ByVal strToFind As String, ByRef lista As ArrayList) As Boolean
-        Dim strToFindAM As String 'strToFind may contains  the "CAD$NOIDW$" stuff
-
         Dim myTreeOp As TreeListOperationFindNodeByText = New TreeListOperationFindNodeByText(InvTree.Columns(0), strToFind, True)
         InvTree.NodesIterator.DoOperation(myTreeOp)
         lista = myTreeOp.listaNodi
