@@ -609,7 +609,7 @@ Public Class ConversioneFile
         Dim oBOM As Inventor.BOM
         Dim invAssembly As Inventor.ApprenticeServerDocument
         Dim isIdw As Boolean
-        Dim reversi As String
+        Dim errMsgFile As String
         Dim invExt As String
         Dim oCompDef As Inventor.ComponentDefinition
 
@@ -666,15 +666,15 @@ Public Class ConversioneFile
                     oCompDef = oBOMRow.ComponentDefinitions.Item(1)
                     fullInvName = oCompDef.Document.fullfilename
                     invExt = Path.GetExtension(fullInvName)
-                    reversi = ""
+                    errMsgFile = ""
                     ' An invalid component gets no node, and the next row of this assembly
                     ' follows.
-                    If Not FileValido(fullInvName, reversi) Then
-                        If reversi <> "" Then
+                    If Not FileValido(fullInvName, errMsgFile) Then
+                        If errMsgFile <> "" Then
                             If errMsgVerifica = "" Then
-                                errMsgVerifica = msgFolderAssemblyBrowseWithErrors & " " & vbCrLf & reversi
+                                errMsgVerifica = msgFolderAssemblyBrowseWithErrors & " " & vbCrLf & errMsgFile
                             Else
-                                errMsgVerifica = errMsgVerifica & vbCrLf & reversi
+                                errMsgVerifica = errMsgVerifica & vbCrLf & errMsgFile
                             End If
                         End If
                         Continue For
@@ -1347,9 +1347,9 @@ trapError:
         ''''''''''''''''''''''''''''''''''''''''''''''''    
         startSearchPath = ""
         Dim fbd As New FolderBrowserDialog
-        Dim reversi As System.Windows.Forms.DialogResult
-        reversi = fbd.ShowDialog()
-        If reversi = System.Windows.Forms.DialogResult.OK Then
+        Dim rDialog As System.Windows.Forms.DialogResult
+        rDialog = fbd.ShowDialog()
+        If rDialog = System.Windows.Forms.DialogResult.OK Then
             startSearchPath = fbd.SelectedPath
             My.Application.Log.WriteEntry("CercaTavoleInCartella " & startSearchPath & " " & Now, System.Diagnostics.TraceEventType.Information)
             ScriviNelLog("CercaTavoleInCartella " & startSearchPath & " " & Now)
@@ -1420,7 +1420,7 @@ trapError:
 
         Dim invFullFileName As String
         Dim invFullFileExtension As String
-        Dim reversiErr As String
+        Dim errMsgFile As String
         For Each invFullFileName In My.Computer.FileSystem.GetFiles(FolderLocation)
             ' Verify if it is an Inventor file.
             Try
@@ -1428,8 +1428,8 @@ trapError:
                 If ("<.IPT><.IAM><.IPN>").Contains(invFullFileExtension.ToUpper()) Then
                     If System.IO.File.Exists(invFullFileName.Replace(invFullFileExtension, ".idw")) Then
                         'controllo validità file chimando lato server
-                        reversiErr = ""
-                        If FileValido(invFullFileName, reversiErr) Then
+                        errMsgFile = ""
+                        If FileValido(invFullFileName, errMsgFile) Then
 
                             Dim strInvName As String = ""
                             '''''''''''''''''''''''''''''''''''''''''''
@@ -1449,11 +1449,11 @@ trapError:
                             End If
                             '''''''''''''''''''''''''''''''
                         Else
-                            If reversiErr <> "" Then
+                            If errMsgFile <> "" Then
                                 If errMsgVerifica = "" Then
-                                    errMsgVerifica = "Ricerca terminata con errori: " & vbCrLf & reversiErr
+                                    errMsgVerifica = "Ricerca terminata con errori: " & vbCrLf & errMsgFile
                                 Else
-                                    errMsgVerifica = errMsgVerifica & vbCrLf & reversiErr
+                                    errMsgVerifica = errMsgVerifica & vbCrLf & errMsgFile
                                 End If
                             End If
                         End If
@@ -1487,7 +1487,7 @@ trapError:
         Dim invFullFileName As String
         Dim invFullFileExtension As String
         'Add missing children
-        Dim reversiErr As String
+        Dim errMsgFile As String
         For Each invFullFileName In My.Computer.FileSystem.GetFiles(FolderLocation)
             ' Verify if it is an Inventor file.
             Dim attributiFile As FileAttributes
@@ -1497,9 +1497,9 @@ trapError:
                     invFullFileExtension = Path.GetExtension(invFullFileName)
                     If ("<.IDW>").Contains(invFullFileExtension.ToUpper()) Then
                         'controllo validità file chimando lato server
-                        reversiErr = ""
+                        errMsgFile = ""
                         'FIX 1.0.0.8 Get valid Inv Doc
-                        If FileValido(invFullFileName, reversiErr) Then
+                        If FileValido(invFullFileName, errMsgFile) Then
                             Dim strInvName As String = ""
                             'get part number
                             Dim listaProp As Object
@@ -1525,11 +1525,11 @@ trapError:
                             'FIX 1.0.0.4 Add missing REF Children
                             AddDrawingReferencedDocuments(invFullFileName, treeListRootNode)
                             ''''''''''''''''''''''''''
-                        ElseIf reversiErr <> "" Then
+                        ElseIf errMsgFile <> "" Then
                             If errMsgVerifica = "" Then
-                                errMsgVerifica = msgFolderAssemblyBrowseWithErrors & " " & vbCrLf & reversiErr
+                                errMsgVerifica = msgFolderAssemblyBrowseWithErrors & " " & vbCrLf & errMsgFile
                             Else
-                                errMsgVerifica = errMsgVerifica & vbCrLf & reversiErr
+                                errMsgVerifica = errMsgVerifica & vbCrLf & errMsgFile
                             End If
                         End If
                     End If
