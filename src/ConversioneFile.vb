@@ -2077,21 +2077,19 @@ trapError:
     ''' 124.
     ''' </summary>
     Public Sub ConvertToBW(ByVal colorBitmap As Bitmap, ByVal nome As String)
-        Dim _pic As Image = colorBitmap
-        _pic.Save(My.Computer.FileSystem.CombinePath(logdirtmp, nome & "_s_color.png"))
-        Dim _bmp As New Drawing.Bitmap(colorBitmap)
-        Dim _color As Byte
-        For _dx As Integer = 0 To colorBitmap.Width - 1
-            For _dy As Integer = 0 To colorBitmap.Height - 1
-                _color = _bmp.GetPixel(_dx, _dy).R * 0.299 + _
-                         _bmp.GetPixel(_dx, _dy).G * 0.587 + _
-                         _bmp.GetPixel(_dx, _dy).B * 0.114
-                _bmp.SetPixel(_dx, _dy, System.Drawing.Color.FromArgb(_color, _color, _color))
+        colorBitmap.Save(My.Computer.FileSystem.CombinePath(logdirtmp, nome & "_s_color.png"))
+        Dim bwBitmap As New Drawing.Bitmap(colorBitmap)
+        Dim grey As Byte
+        For x As Integer = 0 To colorBitmap.Width - 1
+            For y As Integer = 0 To colorBitmap.Height - 1
+                grey = bwBitmap.GetPixel(x, y).R * 0.299 + _
+                       bwBitmap.GetPixel(x, y).G * 0.587 + _
+                       bwBitmap.GetPixel(x, y).B * 0.114
+                bwBitmap.SetPixel(x, y, System.Drawing.Color.FromArgb(grey, grey, grey))
             Next
 
         Next
-        Dim pic As Image = _bmp
-        pic.Save(My.Computer.FileSystem.CombinePath(logdirtmp, nome & "_s_bw.png"))
+        bwBitmap.Save(My.Computer.FileSystem.CombinePath(logdirtmp, nome & "_s_bw.png"))
     End Sub
     ''' <summary>
     ''' Switching to another load mode while nodes are present asks first. OK clears the nodes and
