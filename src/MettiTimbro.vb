@@ -166,7 +166,7 @@ Public Class MettiTimbro
 
         icoManual = New ImageList 'ImageList per le icone dei documenti
         icoManual.ImageSize = New System.Drawing.Size(16, 16)
-        vetImmagini = ".doc,.docx,.xls,.xlsx,.pdf,.idw,.iam,.ipt,.ipn,.dwg,.dxf,.dwfx".Split(CChar(","))
+        vetImmagini = ".doc,.docx,.xls,.xlsx,.pdf,.idw,.iam,.ipt,.ipn,.dwg,.dxf,.dwfx".Split(","c)
 
         'ciclo per estrarre tutte le icone dei tipi documenti del nostro interesse
         For idx = 0 To vetImmagini.Length - 1
@@ -198,12 +198,12 @@ Public Class MettiTimbro
             Dim arrIcon() As String
 
             ' DefaultIcon holds "file,index", e.g. "app.exe,1" gives the file and icon index 1.
-            arrIcon = CType(tipoFile, String).Split(CType(",", Char))
+            arrIcon = tipoFile.Split(","c)
 
-            icoManual.Images.Add(CType(vetImmagini(idx), String).ToUpper(), ReturnIcon(arrIcon(0), CInt(arrIcon(1)), True).ToBitmap)
+            icoManual.Images.Add(vetImmagini(idx).ToUpper(), ReturnIcon(arrIcon(0), CInt(arrIcon(1)), True).ToBitmap)
             ' The stored index is the image's position in icoManual, or -1 (no icon) when its Add
             ' failed.
-            IndiceImmagine.Add(CType(vetImmagini(idx), String).ToUpper(), icoManual.Images.IndexOfKey(CType(vetImmagini(idx), String).ToUpper()))
+            IndiceImmagine.Add(vetImmagini(idx).ToUpper(), icoManual.Images.IndexOfKey(vetImmagini(idx).ToUpper()))
         Next
 
 
@@ -275,7 +275,7 @@ Public Class MettiTimbro
                     Dim vetMystring() As String
                     ' Values come back joined by ";", e.g. "P-100;Bracket", so a part number
                     ' containing ";" shifts the description.
-                    vetMystring = mystring.ToString.Split(CType(";", Char))
+                    vetMystring = mystring.ToString.Split(";"c)
                     Dim Descrizione As String
                     Descrizione = vetMystring(1)
 
@@ -346,7 +346,7 @@ Public Class MettiTimbro
         Dim vetProp() As String
         Dim prop As String
         Dim risultato As String
-        vetProp = listaProp.ToString.Split(CChar(";"))
+        vetProp = listaProp.ToString.Split(";"c)
         risultato = ""
         For Each prop In vetProp
             MyProp = oPropSet.Item(prop)
@@ -451,7 +451,7 @@ Public Class MettiTimbro
         Dim thumbNailPic As Image
 
         thumbnailObj = InvDoc.Thumbnail
-        thumbNailPic = Microsoft.VisualBasic.Compatibility.VB6.Support.IPictureDispToImage((thumbnailObj))
+        thumbNailPic = Microsoft.VisualBasic.Compatibility.VB6.Support.IPictureDispToImage(thumbnailObj)
         ' Squeeze shrinks a larger thumbnail to fit and shows a smaller one at its own size.
         PictureEdit1.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
         PictureEdit1.Image = thumbNailPic
@@ -901,7 +901,7 @@ Public Class MettiTimbro
         ' The expected format is "path|name%value|name%value|...", e.g.
         ' "C:\Prj\A.ipt|Colore%Rosso|Ordine%42|Rev%B". At least three fields must follow the path,
         ' or the reads below go out of range.
-        vetFilePath = stringaAgg.Split(CChar("|"))
+        vetFilePath = stringaAgg.Split("|"c)
         FileOut = vetFilePath(0)
         stringaFieldSave = vetFilePath(1)
         stringaFieldNo = vetFilePath(2)
@@ -987,7 +987,7 @@ Public Class MettiTimbro
                     Dim VetProp3() As String
                     Dim elemento3 As String
                     elemento3 = vetFilePath(x)
-                    VetProp3 = elemento3.Split(CChar("%"))
+                    VetProp3 = elemento3.Split("%"c)
                     ' New ids continue after the highest id seen, e.g. a maximum of 5 gives 6,
                     ' then 7.
                     IdPropMax = IdPropMax + 1
