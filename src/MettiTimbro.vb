@@ -239,7 +239,6 @@ Public Class MettiTimbro
         Dim oBOM As Inventor.BOM = oAsmCompDef.BOM
 
         'scorro tutte le righe della BOM per sapere cosa essa contiene
-        Dim rowNumber As Integer = 0
         Dim oCompDef As Inventor.ComponentDefinition
 
         ' Inventor collections start at 1, so this is the first BOM view.
@@ -251,7 +250,7 @@ Public Class MettiTimbro
             Dim oDoc As ApprenticeServerDocument
 
 
-            Dim mystring As Object
+            Dim valoriProp As Object
             Dim bIdw As Boolean
             Dim estensione As String
             Dim objectArray() As Object
@@ -271,13 +270,13 @@ Public Class MettiTimbro
 
                     NomeFile = oCompDef.Document.fullfilename
 
-                    mystring = GetInventorPropertyValue(NomeFile, "Part number;Description")
-                    Dim vetMystring() As String
+                    valoriProp = GetInventorPropertyValue(NomeFile, "Part number;Description")
+                    Dim vetValoriProp() As String
                     ' Values come back joined by ";", e.g. "P-100;Bracket", so a part number
                     ' containing ";" shifts the description.
-                    vetMystring = mystring.ToString.Split(";"c)
+                    vetValoriProp = valoriProp.ToString.Split(";"c)
                     Dim Descrizione As String
-                    Descrizione = vetMystring(1)
+                    Descrizione = vetValoriProp(1)
 
                     'aggiorno l'albero del browser
 
@@ -316,8 +315,6 @@ Public Class MettiTimbro
                     ' The child document is closed only after its own subtree is loaded.
                     oDoc.Close()
 
-
-                    rowNumber = rowNumber + 1
 
                 End If
             Next
@@ -393,7 +390,6 @@ Public Class MettiTimbro
         If hit.HitInfoType = DevExpress.XtraTreeList.HitInfoType.Cell Then
             ItemSelezionato = hit.Node
             Dim retAppIdx As Integer = InvTree.GetNodeIndex(hit.Node)
-            Dim nodeID As Integer = hit.Node.Id
 
             If retAppIdx = -1 Then
                 Return
@@ -466,24 +462,22 @@ Public Class MettiTimbro
 
     Private Sub ScorriNodi(ByVal Node As DevExpress.XtraTreeList.Nodes.TreeListNodes, ByVal tipoConversione As String)
         Dim singleNode As DevExpress.XtraTreeList.Nodes.TreeListNode
-        Dim cartella As String
+        Dim tagNodo As String
         Dim Code As String
         Dim estensione As String
         For Each singleNode In Node
             If singleNode.Checked Then
                 'Se lo stato del nodo è Checked allora posso effettuare la conversione
 
-                cartella = CType(singleNode.Tag, String)
-                Dim vettoreTmp() As String
-                vettoreTmp = cartella.Split(CChar("$"))
-                Code = vettoreTmp(0)
+                tagNodo = CType(singleNode.Tag, String)
+                Code = tagNodo.Split("$"c)(0)
 
                 'qui devo gestire l'eccezione del disegno cioé mi interessa solo il disegno
                 ' The model's own path follows "CAD$" in the Tag. A folder has no drawing.
                 Dim nomeICad As String = ""
                 If Code = "CAD" Then
-                    estensione = System.IO.Path.GetExtension(Mid(cartella, 5))
-                    nomeICad = Mid(cartella, 5).Replace(estensione, ".idw")
+                    estensione = System.IO.Path.GetExtension(Mid(tagNodo, 5))
+                    nomeICad = Mid(tagNodo, 5).Replace(estensione, ".idw")
                 End If
 
                 ' Checked items without a drawing are skipped silently.
@@ -520,7 +514,6 @@ Public Class MettiTimbro
     End Sub
     Private Sub convertiInDWG(ByVal nomeFile As String)
         Dim nomeFileOut As String
-        nomeFileOut = ""
 
         ' Replace is case-sensitive. nomeFile always ends in lowercase ".idw" because ScorriNodi
         ' builds it that way, so "Pump.idw" becomes "Pump.dwg".
@@ -559,7 +552,6 @@ Public Class MettiTimbro
     Private Sub convertiInADWG(ByVal nomeFile As String)
 
         Dim nomeFileOut As String
-        nomeFileOut = ""
         ' Writes the same .dwg name as convertiInDWG, so both target one file. This one goes
         ' through SaveAs instead of SaveAsInventorDWG.
         nomeFileOut = Replace(nomeFile, ".idw", ".dwg")
@@ -589,7 +581,6 @@ Public Class MettiTimbro
     Private Sub convertiInPDF(ByVal nomeFile As String)
 
         Dim nomeFileOut As String
-        nomeFileOut = ""
         nomeFileOut = Replace(nomeFile, ".idw", ".pdf")
 
         If destFolder <> "" Then
@@ -617,7 +608,6 @@ Public Class MettiTimbro
 
     Private Sub convertiInDXF(ByVal nomeFile As String)
         Dim nomeFileOut As String
-        nomeFileOut = ""
         nomeFileOut = Replace(nomeFile, ".idw", ".dxf")
 
         If destFolder <> "" Then
@@ -646,10 +636,10 @@ Public Class MettiTimbro
         ' The "Seleziona cartella ..." item is recognised by its trailing "...". A chosen folder
         ' is also added as an item so it can be picked again.
         If ComboBoxEdit1.Text.EndsWith("...") Then
-            Dim x As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
-            Dim dr As System.Windows.Forms.DialogResult = x.ShowDialog()
+            Dim folderDialog As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
+            Dim dr As System.Windows.Forms.DialogResult = folderDialog.ShowDialog()
             If dr = System.Windows.Forms.DialogResult.OK Then
-                destFolder = x.SelectedPath
+                destFolder = folderDialog.SelectedPath
                 ComboBoxEdit1.Text = destFolder
                 ComboBoxEdit1.Properties.Items.Add(destFolder)
             End If
@@ -693,10 +683,10 @@ Public Class MettiTimbro
         oCol.ColumnEdit = riCheckEdit
 
         NomeFile = ""
-        Dim x As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
-        Dim dr As System.Windows.Forms.DialogResult = x.ShowDialog()
+        Dim folderDialog As System.Windows.Forms.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
+        Dim dr As System.Windows.Forms.DialogResult = folderDialog.ShowDialog()
         If dr = System.Windows.Forms.DialogResult.OK Then
-            NomeFile = x.SelectedPath
+            NomeFile = folderDialog.SelectedPath
             Dim Descrizione As String
             Descrizione = ""
             pnode = Nothing
@@ -895,7 +885,7 @@ Public Class MettiTimbro
         Dim stringaFieldSave, stringaFieldNo As String
         Dim ReadOnlyStatoRegistrato As Boolean
 
-        Dim iif As Integer
+        Dim i As Integer
         Dim elementoProp As String 'conterra il vettore della prop spezzata
 
         ' The expected format is "path|name%value|name%value|...", e.g.
@@ -930,27 +920,19 @@ Public Class MettiTimbro
         oPropertySet = oPropertySets.Item(k_propSet)
 
 
-        Dim v As Object = Nothing
-
-        Dim SaveFile As Boolean
         Dim x As Integer
-        SaveFile = False
-        Dim NonSaveFile As Boolean
-        NonSaveFile = False
-        Dim PropEstesa As Boolean
-        PropEstesa = False
         Dim StringaCercaEsistenti As String
         StringaCercaEsistenti = ""
 
 
         ' Each field scans the whole property set, which also finds the highest PropId used below.
         ' IdPropMax starts at 0.
-        For iif = 1 To UBound(vetFilePath, 1)
+        For i = 1 To UBound(vetFilePath, 1)
 
             Dim ArrayStr() As String
             Dim elementoStr As String
 
-            elementoStr = vetFilePath(iif)
+            elementoStr = vetFilePath(i)
 
             ArrayStr = elementoStr.Split(CChar(k_separatore2))
 
@@ -971,7 +953,7 @@ Public Class MettiTimbro
                     UpDate = True
                     ' Records the index of each field that matched an existing property as a "<n>"
                     ' marker, e.g. "<1><3>". The brackets keep "<1>" from matching inside "<11>".
-                    StringaCercaEsistenti = StringaCercaEsistenti & "<" & CStr(iif) & ">"
+                    StringaCercaEsistenti = StringaCercaEsistenti & "<" & CStr(i) & ">"
                 End If
 
             Next
