@@ -459,7 +459,7 @@ TimErr:
     ''' names are tried in order and the first one present wins. The result is Nothing if none match
     ''' or if the primary lookup fails, in which case the error is logged.
     ''' </summary>
-    Function AddImageToRibbonCollection(ByVal imageIndex As String, ByVal alternative As String, ByVal imageCollection As DevExpress.Utils.ImageCollection, ByVal hshImageList As Hashtable, ByVal iconsList As ImageList)
+    Function AddImageToRibbonCollection(ByVal imageKey As String, ByVal alternative As String, ByVal imageCollection As DevExpress.Utils.ImageCollection, ByVal hshImageList As Hashtable, ByVal iconsList As ImageList)
 
         Dim iconRibbon As System.Drawing.Image
         Dim arrImageName As String()
@@ -467,15 +467,15 @@ TimErr:
         iconRibbon = Nothing
 
 
-        If Not hshImageList(imageIndex) Is Nothing Then
+        If Not hshImageList(imageKey) Is Nothing Then
 
             Try
 
-                If Not imageCollection.Images.Contains(iconsList.Images.Item(hshImageList(imageIndex))) Then
-                    imageCollection.Images.Add(iconsList.Images.Item(hshImageList(imageIndex)), imageIndex)
+                If Not imageCollection.Images.Contains(iconsList.Images.Item(hshImageList(imageKey))) Then
+                    imageCollection.Images.Add(iconsList.Images.Item(hshImageList(imageKey)), imageKey)
                 End If
 
-                iconRibbon = imageCollection.Images.Item(imageIndex)
+                iconRibbon = imageCollection.Images.Item(imageKey)
             Catch ex As Exception
                 ScriviNelLog(ex.Message & " " & Now)
             End Try

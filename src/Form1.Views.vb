@@ -437,11 +437,11 @@ Partial Public Class Form1
         End If
 
         convertiDis.errMsgVerifica = ""
-        Dim blnAssenzaFileNellaCartella As Boolean
+        Dim okLoad As Boolean
         ' SetLoadFromFolder sets the flag. The folder dialog is only shown when it comes back
         ' True.
-        convertiDis.SetLoadFromFolder(currLM, blnAssenzaFileNellaCartella)
-        If Not blnAssenzaFileNellaCartella Then Exit Sub
+        convertiDis.SetLoadFromFolder(currLM, okLoad)
+        If Not okLoad Then Exit Sub
         ' The search path is cleared before the dialog opens. If the dialog is cancelled it stays
         ' empty, so the next search starts again from the folder saved in the session file.
         convertiDis.startSearchPath = ""
