@@ -249,8 +249,8 @@ Partial Public Class Form1
                 ' image index and icon list. The second extension argument lists the extensions
                 ' that share the icon, such as DWF with DWFX.
                 Dim ii As Image
-                ii = AddImageToRibbonCollection(".page", ".page", ribbonImageCollection, convertiDis.IndiceImmagine, convertiDis.icoConv)
-                ii = AddImageToRibbonCollection(".page", ".page", ribbonImageCollectionLarge, convertiDis.IndiceImmagine, convertiDis.icoConv)
+                AddImageToRibbonCollection(".page", ".page", ribbonImageCollection, convertiDis.IndiceImmagine, convertiDis.icoConv)
+                AddImageToRibbonCollection(".page", ".page", ribbonImageCollectionLarge, convertiDis.IndiceImmagine, convertiDis.icoConv)
                 ii = AddImageToRibbonCollection(".PDF", ".page", ribbonImageCollection, convertiDis.IndiceImmagine, convertiDis.icoConv)
                 iIDW_PDF.ImageIndex = ribbonImageCollection.Images.IndexOf(ii)
                 ii = AddImageToRibbonCollection(".DWG", ".page", ribbonImageCollection, convertiDis.IndiceImmagine, convertiDis.icoConv)
