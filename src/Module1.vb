@@ -9,21 +9,21 @@ Module Module1
     Public Declare Function DestroyIcon Lib "User32" (ByVal hIcon As IntPtr) As Integer
 
     Function ReturnIcon(ByVal Path As String, ByVal Index As Integer, Optional ByVal small As Boolean = False) As Icon
-        Dim Micon As IntPtr
-        Dim Micon2 As IntPtr
-        ExtractIcon(Path, Index, Micon, Micon2, 1)
+        Dim hIconLarge As IntPtr
+        Dim hIconSmall As IntPtr
+        ExtractIcon(Path, Index, hIconLarge, hIconSmall, 1)
         ' If Index yields no icon, the first icon in the file is tried.
-        If Micon = 0 Then ExtractIcon(Path, 0, Micon, Micon2, 1)
+        If hIconLarge = 0 Then ExtractIcon(Path, 0, hIconLarge, hIconSmall, 1)
         ' Only the large handle decides success. Nothing means neither index gave an icon.
         ' FromHandle does not own the handles, so a copy is returned and both handles are destroyed.
-        If Not Micon = 0 Then
-            If True = small Then
-                ReturnIcon = Icon.FromHandle(Micon2).Clone
+        If Not hIconLarge = 0 Then
+            If small Then
+                ReturnIcon = Icon.FromHandle(hIconSmall).Clone
             Else
-                ReturnIcon = Icon.FromHandle(Micon).Clone
+                ReturnIcon = Icon.FromHandle(hIconLarge).Clone
             End If
-            DestroyIcon(Micon)
-            DestroyIcon(Micon2)
+            DestroyIcon(hIconLarge)
+            DestroyIcon(hIconSmall)
         Else
             Return Nothing
         End If
