@@ -90,26 +90,25 @@ Public Class IconaPerFile
             attr = attr Or FILE_ATTRIBUTE_DIRECTORY
         End If
 
-        Const dir As String = "_"
+        Const nomeBase As String = "_"
         Dim startingDirectory As String = IIf(System.IO.Path.GetTempPath.EndsWith("\"), System.IO.Path.GetTempPath, System.IO.Path.GetTempPath & "\")
         ' path is an extension without its dot. For example, "txt" with temp folder C:\Temp gives
         ' C:\Temp\_.txt.
-        Dim punto As String = startingDirectory & dir & "." & path
-        Dim chiusura As Boolean = False
-        Dim shilIcon As New IntPtr()
+        Dim fileSonda As String = startingDirectory & nomeBase & "." & path
+        Dim fileCreato As Boolean = False
         Dim fi As New SHFILEINFO()
 
-        ' An empty file is created only if none exists. chiusura records this, so only a file made
+        ' An empty file is created only if none exists. fileCreato records this, so only a file made
         ' here gets deleted and an existing one is left alone.
-        If Not System.IO.File.Exists(punto) Then
-            chiusura = True
-            Dim writer As System.IO.StreamWriter = System.IO.File.CreateText(punto)
+        If Not System.IO.File.Exists(fileSonda) Then
+            fileCreato = True
+            Dim writer As System.IO.StreamWriter = System.IO.File.CreateText(fileSonda)
             writer.Close()
         End If
         ' cbFileInfo must be the marshalled size of SHFILEINFO.
-        shilIcon = SHGetFileInfo(punto, attr, fi, CType(Marshal.SizeOf(GetType(SHFILEINFO)), UInteger), flags)
-        If (chiusura = True) Then
-            System.IO.File.Delete(punto)
+        SHGetFileInfo(fileSonda, attr, fi, CType(Marshal.SizeOf(GetType(SHFILEINFO)), UInteger), flags)
+        If (fileCreato = True) Then
+            System.IO.File.Delete(fileSonda)
         End If
         ' Icon.FromHandle does not take ownership of fi.hIcon, so a copy is returned and the shell
         ' handle is destroyed.
