@@ -188,18 +188,18 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub salvaProgettoLista()
         Dim saveDialog As New SaveFileDialog()
-        Dim saveLib = ""
+        Dim fileToSave = ""
 
         saveDialog.Filter = "file xml (*.xml)|*.xml"
         If saveDialog.ShowDialog() = DialogResult.OK Then
-            saveLib = saveDialog.FileName
-            If saveLib = "" Then Exit Sub 'se non viene inserito il nome file
+            fileToSave = saveDialog.FileName
+            If fileToSave = "" Then Exit Sub 'se non viene inserito il nome file
         Else : Exit Sub
         End If
 
 
-        manuale.CreaFileXml(saveLib)
-        fullFileNameManuale = saveLib
+        manuale.CreaFileXml(fileToSave)
+        fullFileNameManuale = fileToSave
         Me.Text = "ToDoT - " & IO.Path.GetFileNameWithoutExtension(fullFileNameManuale)
         blnManualProjectEdited = False
     End Sub
