@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports DevExpress.XtraPrinting
 Imports System.Data.SqlClient
 
-Imports Autodesk.Inventor
+Imports Inventor
 Imports DevExpress.XtraEditors
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Manuale
