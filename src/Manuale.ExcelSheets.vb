@@ -162,7 +162,7 @@ Partial Public Class Manuale
         nameDest = objXl.ActiveSheet
         objXl.Sheets.Add(, nameDest)
         Dim wsNuovo As Object = objXl.ActiveSheet
-        With wsNuovo.Shapes.AddLine(xlEdgeRight, 350, 350, 350).Line
+        With wsNuovo.Shapes.AddLine(10, 350, 350, 350).Line
             .DashStyle = 1
             .ForeColor.RGB = RGB(0, 0, 0)
         End With

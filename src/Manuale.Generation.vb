@@ -481,7 +481,7 @@ Partial Public Class Manuale
         Dim riga As Integer
         riga = 5
         ' BOM rows start at row 6. Columns are 9 for element, 13 for quantity, 10 for part number
-        ' and 11 for description, the last two taken from the constants' values.
+        ' and 11 for description.
         riga = riga + 1
         If listaBom.Count > 0 Then
 
@@ -492,8 +492,8 @@ Partial Public Class Manuale
                 shNew.cells(riga, 9).Value = strDat(0)
                 shNew.cells(riga, 13).Value = strDat(1)
 
-                shNew.cells(riga, xlEdgeRight).Value = strDat(2)
-                shNew.cells(riga, xlInsideVertical).Value = strDat(3)
+                shNew.cells(riga, 10).Value = strDat(2)
+                shNew.cells(riga, 11).Value = strDat(3)
 
 
                 riga = riga + 1

@@ -66,11 +66,9 @@ Partial Public Class Manuale
                         ElseIf (pl.PartsListColumns.Item(j).Title = "QTÀ") Then
                             shNew.cells(riga, 13).Value = C.Value
                         ElseIf (pl.PartsListColumns.Item(j).Title = "NUMERO PARTE") Then
-                            ' xlEdgeRight and xlInsideVertical are used here only for their values
-                            ' 10 and 11 as column numbers.
-                            shNew.cells(riga, xlEdgeRight).Value = C.Value
+                            shNew.cells(riga, 10).Value = C.Value
                         ElseIf (pl.PartsListColumns.Item(j).Title = "DESCRIZIONE") Then
-                            shNew.cells(riga, xlInsideVertical).Value = C.Value
+                            shNew.cells(riga, 11).Value = C.Value
                         End If
 
                     Next

@@ -476,7 +476,7 @@ Partial Public Class Manuale
 
         'Inserisce la categoria
         'Inserisce la descrizione
-        objXl.ActiveSheet.Cells(1, xlInsideVertical).Value = "Categoria"
+        objXl.ActiveSheet.Cells(1, 11).Value = "Categoria"
         objXl.ActiveSheet.Cells(23, 15).Value = "Descrizione"
         objXl.ActiveSheet.Cells(24, 15).Value = "Revisione"
 
