@@ -96,51 +96,50 @@ Partial Public Class Manuale
         ' This works on the class fields objXl and shNew, which must already point to the Excel
         ' application and target sheet.
         shNew.Range(shNew.Cells(startRow, startCol), shNew.Cells(endRow, endCol)).Select
-        ' Excel border indexes 5 and 6 are the diagonals, 7 the left edge and 9 the bottom edge.
-        With objXl.Selection.Borders(5)
+        With objXl.Selection.Borders(xlDiagonalDown)
             .LineStyle = xlNone
 
 
         End With
-        With objXl.Selection.Borders(6)
+        With objXl.Selection.Borders(xlDiagonalUp)
             .LineStyle = xlNone
 
         End With
 
         'sinistra bordo
-        With objXl.Selection.Borders(7)
-            .LineStyle = 1
+        With objXl.Selection.Borders(xlEdgeLeft)
+            .LineStyle = xlContinuous
             .ColorIndex = xlAutomatic
-            .Weight = 2
+            .Weight = xlThin
         End With
 
-        With objXl.Selection.Borders(9)
-            .LineStyle = 1
+        With objXl.Selection.Borders(xlEdgeBottom)
+            .LineStyle = xlContinuous
             .ColorIndex = xlAutomatic
-            .Weight = 2
+            .Weight = xlThin
         End With
 
         'destra bordo
         With objXl.Selection.Borders(xlEdgeRight)
-            .LineStyle = 1
+            .LineStyle = xlContinuous
             .ColorIndex = xlAutomatic
-            .Weight = 2
+            .Weight = xlThin
         End With
 
         'linee interne verticali
         With objXl.Selection.Borders(xlInsideVertical)
-            .LineStyle = 1
+            .LineStyle = xlContinuous
             .ColorIndex = xlAutomatic
-            .Weight = 2
+            .Weight = xlThin
         End With
 
         'linee interne orizzontali
         If vMerge > 0 Then
 
             With objXl.Selection.Borders(xlInsideHorizontal)
-                .LineStyle = 1
+                .LineStyle = xlContinuous
                 .ColorIndex = xlAutomatic
-                .Weight = 2
+                .Weight = xlThin
             End With
         End If
 
