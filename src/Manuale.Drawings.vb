@@ -50,11 +50,11 @@ FineErrore:
         Return True
     End Function
     ''' <summary>
-    ''' Close(1) passes True for SkipSave, closing without saving.
+    ''' Closes the document without saving it.
     ''' </summary>
     Public Sub InvClose(ByVal invDoc As Inventor.Document)
         'Chiudo il messaggio
-        invDoc.Close(1)
+        invDoc.Close(True)
     End Sub
 
     Public Sub StampaTavola(ByVal listaDisegni As ArrayList)

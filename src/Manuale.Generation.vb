@@ -282,8 +282,7 @@ Partial Public Class Manuale
 
             Dim oDrD As Inventor.DrawingDocument
 
-            ' Not &H0 is -1, that is True, so the drawing opens visibly.
-            oDrD = oInvApp.Documents.Open(drawFullName, Not &H0)
+            oDrD = oInvApp.Documents.Open(drawFullName, True)
 
             Dim Listabom As New ArrayList
             ' The parts list is read before editaDis, and is still written to the sheet when

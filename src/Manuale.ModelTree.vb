@@ -27,7 +27,7 @@ Partial Public Class Manuale
         Dim nodeid As Int32
         ' node is assigned only for this hit type, so a click anywhere else leaves it Nothing and
         ' the handler exits below.
-        If TLhit.HitInfoType = xlInsideHorizontal Then
+        If TLhit.HitInfoType = HitInfoType.Cell Then
             node = TLhit.Node
             rowid = InvTree.GetNodeIndex(TLhit.Node)
             nodeid = TLhit.Node.Id
@@ -126,7 +126,7 @@ Partial Public Class Manuale
         Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
         Dim rowid As Int32
         Dim nodeid As Int32
-        If TLhit.HitInfoType = xlInsideHorizontal Then
+        If TLhit.HitInfoType = HitInfoType.Cell Then
             node = TLhit.Node
             rowid = InvTree.GetNodeIndex(TLhit.Node)
             nodeid = TLhit.Node.Id
@@ -369,7 +369,7 @@ Partial Public Class Manuale
 
         Dim i As Integer = 0
         For Each oBOMRow In oBOM.BOMViews.Item(1).BOMRows
-            If oBOMRow.BOMStructure = 51971 Or oBOMRow.BOMStructure = 51972 Then Continue For
+            If oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kPhantomBOMStructure Or oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kReferenceBOMStructure Then Continue For
 
 
             ' Get the first component defintion.
@@ -528,8 +528,8 @@ Partial Public Class Manuale
 
     ''' <summary>
     ''' Adds one tree node per BOM row of oParentDoc under parentNode and recurses into
-    ''' sub-assemblies, so the tree mirrors the assembly nesting. Rows whose BOMStructure equals
-    ''' either value below are skipped.
+    ''' sub-assemblies, so the tree mirrors the assembly nesting. Phantom and reference rows are
+    ''' skipped.
     ''' </summary>
     Public Sub LoadBillOfMaterials(ByVal oParentDoc As Inventor.ApprenticeServerDocument, ByVal Level As Long, ByVal parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode)
 
@@ -556,7 +556,7 @@ Partial Public Class Manuale
 
             For Each oBOMRow In oBOM.BOMViews.Item(1).BOMRows
 
-                If oBOMRow.BOMStructure = 51971 Or oBOMRow.BOMStructure = 51972 Then Continue For
+                If oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kPhantomBOMStructure Or oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kReferenceBOMStructure Then Continue For
                 ' Set only when at least one row survives the filter, so an assembly whose rows
                 ' are all skipped stays a leaf.
                 parentNode.HasChildren = True

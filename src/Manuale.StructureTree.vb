@@ -34,7 +34,7 @@ Partial Public Class Manuale
 
 
         Dim DrwDoc As DrawingDocument
-        DrwDoc = oApp.Documents.Open(PercorsoFile, 0)
+        DrwDoc = oApp.Documents.Open(PercorsoFile, False)
 
         Dim oSheets As Sheets
         oSheets = DrwDoc.Sheets

@@ -137,7 +137,7 @@ Partial Public Class Manuale
 
             ' The option is set only when the translator reports that it has save-copy options for
             ' this document.
-            NameValues.Value("All_Color_AS_Black") = CType(0, Integer)
+            NameValues.Value("All_Color_AS_Black") = 0
 
         End If
 
