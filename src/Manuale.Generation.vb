@@ -22,7 +22,6 @@ Partial Public Class Manuale
         Dim xmlDoc As New Xml.XmlDocument
         Dim newNode As Xml.XmlNode
         Dim articolo As Xml.XmlNodeList
-        Dim children As Xml.XmlNodeList
         Dim TreeListNode As DevExpress.XtraTreeList.Nodes.TreeListNode
 
 
@@ -68,17 +67,14 @@ Partial Public Class Manuale
             figlio = newNode.ChildNodes
             For Each appoNode In figlio
                 Dim tree1Parent As DevExpress.XtraTreeList.Nodes.TreeListNode
-                Dim str1(0) As String, str2
-
-                str1(0) = appoNode.ChildNodes(0).InnerText.ToString
-                str2 = str1
+                Dim cellValues() As String = {appoNode.ChildNodes(0).InnerText}
                 ' A Parentid of "-1" marks a root node. Any other value is taken as the Id of a
                 ' node already appended in this load, so in the file a parent must come before its
                 ' children.
                 If appoNode.Attributes("Parentid").Value.ToString = "-1" Then
-                    tree1Parent = TreeList2.AppendNode(str2, TreeListNode)
+                    tree1Parent = TreeList2.AppendNode(cellValues, TreeListNode)
                 Else
-                    tree1Parent = TreeList2.AppendNode(str2, CInt(appoNode.Attributes("Parentid").Value))
+                    tree1Parent = TreeList2.AppendNode(cellValues, CInt(appoNode.Attributes("Parentid").Value))
                 End If
 
                 ' Attribute values are converted implicitly. A missing attribute, or a "checked"
@@ -114,11 +110,8 @@ Partial Public Class Manuale
             If Node.HasChildNodes = True Then
                 LeggiSottoNodiXml(Node.ChildNodes, parentNode)
             Else
-                Dim tree1Parent As DevExpress.XtraTreeList.Nodes.TreeListNode
-                Dim str1(0) As String, str2
-                str1(0) = Node.InnerText.ToString
-                str2 = str1
-                TreeListNodeFIGLIO = TreeList2.AppendNode(str2, parentNode)
+                Dim cellValues() As String = {Node.InnerText}
+                TreeListNodeFIGLIO = TreeList2.AppendNode(cellValues, parentNode)
                 parentNode = TreeListNodeFIGLIO
             End If
 
@@ -215,7 +208,6 @@ Partial Public Class Manuale
         End If
 
         Dim tipoFoglio As String
-        Dim correzioneVerticale As Double
 
         Dim strTipiValidi As String = "<.IAM><.IPN>"
         Dim est As String
@@ -225,9 +217,7 @@ Partial Public Class Manuale
         End If
         Dim versione As String
         versione = Me.Parent.Parent.Parent.Text
-        Dim nomeCompleto As String
 
-        Dim rotConv As Double
 
         tipoFoglio = "A4"
 
@@ -339,7 +329,6 @@ Partial Public Class Manuale
         Dim sheetRowCount As Long
         Dim oPartsList As Inventor.PartsList
         Dim elemento As String
-        Dim column As String
         Dim intcolumn As Long
         Dim quantita As String
         Dim partNumber As String

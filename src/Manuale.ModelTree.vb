@@ -24,13 +24,11 @@ Partial Public Class Manuale
         TLhit = TreeList2.CalcHitInfo(e.Location)
         Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
         Dim rowid As Int32
-        Dim nodeid As Int32
         ' node is assigned only for this hit type, so a click anywhere else leaves it Nothing and
         ' the handler exits below.
         If TLhit.HitInfoType = HitInfoType.Cell Then
             node = TLhit.Node
             rowid = InvTree.GetNodeIndex(TLhit.Node)
-            nodeid = TLhit.Node.Id
             If rowid = -1 Then
                 Exit Sub
             End If
@@ -125,11 +123,9 @@ Partial Public Class Manuale
         TLhit = InvTree.CalcHitInfo(e.Location)
         Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
         Dim rowid As Int32
-        Dim nodeid As Int32
         If TLhit.HitInfoType = HitInfoType.Cell Then
             node = TLhit.Node
             rowid = InvTree.GetNodeIndex(TLhit.Node)
-            nodeid = TLhit.Node.Id
             If rowid = -1 Then
                 Exit Sub
             End If
@@ -367,7 +363,6 @@ Partial Public Class Manuale
         Dim oBOMRow As Inventor.BOMRow
         Dim oCompDef As Inventor.ComponentDefinition
 
-        Dim i As Integer = 0
         For Each oBOMRow In oBOM.BOMViews.Item(1).BOMRows
             If oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kPhantomBOMStructure Or oBOMRow.BOMStructure = Inventor.BOMStructureEnum.kReferenceBOMStructure Then Continue For
 
@@ -391,7 +386,6 @@ Partial Public Class Manuale
             Next
 
             MsgBox(oBOMRow.TotalQuantity.ToString)
-            i = i + 1
         Next
 
     End Sub
@@ -464,8 +458,6 @@ Partial Public Class Manuale
         Me.InvTree.Columns(2).Caption = "Descrizione"
         Me.InvTree.Columns(2).Visible = True
 
-
-        Dim newNode As DevExpress.XtraTreeList.Nodes.TreeListNode
 
         Dim repo As New RepositoryItemPictureEdit
         Me.InvTree.RepositoryItems.Add(repo)
@@ -546,8 +538,6 @@ Partial Public Class Manuale
         Dim oBOMRow As Inventor.BOMRow
         Dim oCompDef As Inventor.ComponentDefinition
 
-        Dim i As Integer = 0
-
         If oBOM.BOMViews.Item(1).BOMRows.Count > 0 Then
 
             Dim oAppApprentice As New Inventor.ApprenticeServerComponent
@@ -606,7 +596,6 @@ Partial Public Class Manuale
                     LoadBillOfMaterials(apprenticeSvrDoc, Level + 1, node)
                 End If
                 apprenticeSvrDoc.Close()
-                i = i + 1
 
             Next
             oAppApprentice.Close()

@@ -208,8 +208,6 @@ Partial Public Class Manuale
     End Sub
     Public Sub CaricaStruttura()
         TreeList2.OptionsBehavior.DragNodes = True
-        Dim ParentNode As TreeListNode = Nothing
-        Dim newUnboundNodeData As Object() = New Object() {"Pippo"}
         TreeList2.Columns.Add()
         TreeList2.Columns(0).Caption = "Struttura manuale"
         TreeList2.Columns(0).Visible = True

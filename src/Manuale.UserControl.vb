@@ -208,7 +208,6 @@ Partial Public Class Manuale
                 Dim sval As String = ooNode.Item(0)
                 If Not ooNode.ParentNode Is Nothing Then
                     Dim parSval As String = ooNode.ParentNode.Item(0)
-                    Dim firsChar As String = Strings.Left(parSval, 1)
                     If Not ooNode.ParentNode.Item(0) = Nothing Then
                         ' Lines are written in pre-order as "child$parent", and roots are written
                         ' as the bare name. ScorriStrutturaManuale depends on this "$" layout and
