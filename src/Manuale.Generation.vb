@@ -295,7 +295,7 @@ Partial Public Class Manuale
                 jpgDwfFile = nomeDwfxOk.Replace(System.IO.Path.GetExtension(nomeDwfxOk), "_0.jpg")
 
 
-                Dim exportImagesDwf As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath.ToString, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
+                Dim exportImagesDwf As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
                 ' Both paths are quoted so that spaces in folder names survive the command line.
                 Dim arguments As String = """" & exportImagesDwf & """ """ & nomeDwfxOk & """ False"
 

@@ -248,7 +248,7 @@ Partial Public Class Manuale
             fullFileNameImg = fullFilenameDWF.Replace(Path.GetExtension(fullFilenameDWF), "_0.jpg")
 
 
-            Dim fullFileExe As String = Path.Combine(My.Application.Info.DirectoryPath.ToString, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
+            Dim fullFileExe As String = Path.Combine(My.Application.Info.DirectoryPath, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
             Dim args = """" & fullFileExe & """ """ & fullFilenameDWF & """ False"
 
             My.Application.Log.WriteEntry(System.Reflection.MethodInfo.GetCurrentMethod.ToString & vbTab & Now, TraceEventType.Information)
@@ -407,9 +407,7 @@ Partial Public Class Manuale
 
 
         Dim s As String = listaProp.ToString
-        Dim carDelim(0) As Char
-        carDelim(0) = ";"
-        Dim arrayProp() As String = s.Split(carDelim)
+        Dim arrayProp() As String = s.Split(";"c)
         Dim ris As String = ""
         For Each prop As String In arrayProp
             oProp = oPropSet.Item(prop)

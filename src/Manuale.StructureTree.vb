@@ -263,7 +263,7 @@ Partial Public Class Manuale
             e.Effect = DragDropEffects.None
             Return
         End If
-        If CStr(sourceNode.Tag.ToString).StartsWith("CAD") Then
+        If sourceNode.Tag.ToString.StartsWith("CAD") Then
 
             ' ListaFileCad is keyed by the text in the node's first column; .IPT files cannot be
             ' dropped.
@@ -293,7 +293,7 @@ Partial Public Class Manuale
 
         Dim targetNode As TreeListNode = list.AppendNode(lst.ToArray, parent)
         targetNode.Checked = True
-        targetNode.Tag = CType(node.Tag, Object)
+        targetNode.Tag = node.Tag
         targetNode.StateImageIndex = node.StateImageIndex
         ' Children are added under the new copy's Id, so the copied branch keeps the same nesting.
         parent = targetNode.Id

@@ -410,7 +410,7 @@ Partial Public Class Manuale
                 nomeJpg = nomeDWFX.Replace(System.IO.Path.GetExtension(nomeDWFX), "_0.jpg")
 
                 'Crea il JPG
-                nomeEXE2Start = System.IO.Path.Combine(My.Application.Info.DirectoryPath.ToString, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
+                nomeEXE2Start = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "EsportaImmaginiDwf\EsportaImmaginiDwf.exe")
 
 
                 ' Both paths are quoted so folders with spaces reach the converter as single
