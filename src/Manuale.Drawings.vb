@@ -81,10 +81,10 @@ FineErrore:
             Dim creaDwf As Boolean = False
             Dim creadwg As Boolean = False
             If creaDwf = True Then
-                ppp(oDoc, invApp, "PDF")
+                PubblicaConLayerComponenti(oDoc, invApp, "PDF")
                 oDoc.Close(True)
             ElseIf creadwg = True Then
-                ppp(oDoc, invApp, "DWG")
+                PubblicaConLayerComponenti(oDoc, invApp, "DWG")
                 oDoc.Close(True)
             ElseIf lastUpdate = True Then
                 ' When editaDis returns False it has already closed the document, so it is not

@@ -3,11 +3,11 @@ Partial Public Class Manuale
 
 
 #Region "Nuove procedure"
-    Public Sub ppp(ByVal oDoc As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByVal tipo As String)
+    Public Sub PubblicaConLayerComponenti(ByVal oDoc As Inventor.DrawingDocument, ByVal invApp As Inventor.Application, ByVal tipo As String)
 
         ' Only the first sheet's balloons and views are processed.
-        For Each oBlrln As Inventor.Balloon In oDoc.Sheets.Item(1).Balloons
-            For Each valueSet As Inventor.BalloonValueSet In oBlrln.BalloonValueSets
+        For Each oBalloon As Inventor.Balloon In oDoc.Sheets.Item(1).Balloons
+            For Each valueSet As Inventor.BalloonValueSet In oBalloon.BalloonValueSets
 
                 Dim msg As String = "Balloon Item Number: "
                 If valueSet.OverrideValue = "" Then
@@ -34,15 +34,15 @@ Partial Public Class Manuale
                             msg = msg & vbCrLf & "     " & oCompDef.Document.DisplayName
 
 
-                            Dim nnm As String = oCompDef.Document.DisplayName
-                            Dim nnmSino As String
-                            If nnm.Contains(".") Then
+                            Dim nomeVisualizzato As String = oCompDef.Document.DisplayName
+                            Dim nomeComponente As String
+                            If nomeVisualizzato.Contains(".") Then
                                 ' This keeps the display name up to the first dot, so "Bolt.ipt"
                                 ' gives "Bolt". A name without a dot is used whole, and the result
                                 ' names the layer.
-                                nnmSino = Mid(nnm, 1, InStr(nnm, ".") - 1)
+                                nomeComponente = Mid(nomeVisualizzato, 1, InStr(nomeVisualizzato, ".") - 1)
                             Else
-                                nnmSino = nnm
+                                nomeComponente = nomeVisualizzato
                             End If
 
                             Dim oLayer As Inventor.Layer = Nothing
@@ -53,7 +53,7 @@ Partial Public Class Manuale
                             ' name already exists it is reused, so repeated balloons for the same
                             ' component share it.
                             For Each ooLayer As Inventor.Layer In oDoc.StylesManager.Layers
-                                If ooLayer.Name = nnmSino Then
+                                If ooLayer.Name = nomeComponente Then
                                     trovato = True
                                     oLayer = ooLayer
                                     Exit For
@@ -63,11 +63,11 @@ Partial Public Class Manuale
                                 ' When no layer matches, the first layer in the style list is
                                 ' copied under the component name, so the new layer starts with
                                 ' that layer's style.
-                                oLayer = oDoc.StylesManager.Layers.Item(1).Copy(nnmSino)
+                                oLayer = oDoc.StylesManager.Layers.Item(1).Copy(nomeComponente)
                             End If
-                            oBlrln.Layer = oLayer
+                            oBalloon.Layer = oLayer
 
-                            CambiaLayer(nnmSino, oLayer, oDoc, invApp)
+                            CambiaLayer(nomeComponente, oLayer, oDoc, invApp)
 
                         Next
                     End If
@@ -102,8 +102,8 @@ Partial Public Class Manuale
                 ' The occurrence name is cut at the first ":", so "Bolt:2" is compared as "Bolt". A
                 ' name without ":" is compared whole.
                 If NomeComp = Split(oCompO.Name, ":")(0) Then
-                    For Each vv As Inventor.DrawingCurve In ooDRV.DrawingCurves(oCompO)
-                        For Each curveSegment As Inventor.DrawingCurveSegment In vv.Segments
+                    For Each oCurve As Inventor.DrawingCurve In ooDRV.DrawingCurves(oCompO)
+                        For Each curveSegment As Inventor.DrawingCurveSegment In oCurve.Segments
                             dCurves.Add(curveSegment)
                         Next
                     Next
@@ -371,7 +371,7 @@ Partial Public Class Manuale
         'Apre disegno 2D indicato parte cliente 
         On Error Resume Next
         Dim CadApp As Inventor.Application = Nothing
-        Dim _CadDoc As Inventor.DrawingDocument
+        Dim cadDoc As Inventor.DrawingDocument
 
         'Verifica se è già attiva una sessione dell'applicazione Cad
         CadApp = GetObject(, "Inventor.Application")
@@ -390,21 +390,21 @@ Partial Public Class Manuale
             AppActivate(CadApp.Caption)
 
             'Carica il disegno di riferimento
-            _CadDoc = CadApp.Documents.Open(fileNameIDW, True)
+            cadDoc = CadApp.Documents.Open(fileNameIDW, True)
 
             'Modifica disegno Cad 2D
-            If editaDis(_CadDoc, CadApp) Then
+            If editaDis(cadDoc, CadApp) Then
 
                 Dim nomeJpg As String
                 Dim nomeDWFX, nomeEXE2Start As String
-                nomeDWFX = _CadDoc.FullDocumentName.Replace(System.IO.Path.GetExtension(_CadDoc.FullDocumentName), ".dwfx")
+                nomeDWFX = cadDoc.FullDocumentName.Replace(System.IO.Path.GetExtension(cadDoc.FullDocumentName), ".dwfx")
 
 
                 'Produce il DWFX
                 PublishDWF(nomeDWFX, CadApp)
 
                 'Chiude il disegno
-                _CadDoc.Close(True)
+                cadDoc.Close(True)
 
                 ' The image name is derived from the DWFX name, so "A1.dwfx" becomes "A1_0.jpg".
                 nomeJpg = nomeDWFX.Replace(System.IO.Path.GetExtension(nomeDWFX), "_0.jpg")
