@@ -144,11 +144,11 @@ FineErrore:
         Dim padre As TreeListNode = Nothing
 
         Dim nodo As TreeListNode
-        Dim myPercorso As String = System.IO.Path.GetExtension(fullFileName)
+        Dim estensione As String = System.IO.Path.GetExtension(fullFileName)
         ' A part has a drawing when an .idw with the same path and name exists, e.g. C:\P\A.ipt is
         ' checked as C:\P\A.idw. The picture column then shows the drawing icon, otherwise it
         ' stays empty.
-        If System.IO.File.Exists(fullFileName.Replace(myPercorso, ".idw")) Then
+        If System.IO.File.Exists(fullFileName.Replace(estensione, ".idw")) Then
             Dim immagineManual As System.Drawing.Image = icoManual.Images.Item(IndiceImmagine(".IDW"))
             ' The values follow the column order: name, drawing icon, full path.
             nodo = InvTree.AppendNode(New Object() {apprenticeDoc.DisplayName, immagineManual, fullFileName}, padre)
@@ -156,7 +156,7 @@ FineErrore:
             nodo = InvTree.AppendNode(New Object() {apprenticeDoc.DisplayName, Nothing, fullFileName}, padre)
         End If
 
-        nodo.StateImageIndex = IndiceImmagine(UCase(myPercorso))
+        nodo.StateImageIndex = IndiceImmagine(UCase(estensione))
         nodo.Tag = "CAD$" & fullFileName
 
         ' Keys are display names. The first path seen for a name is kept, and later parts with the
@@ -189,8 +189,8 @@ FineErrore:
                               ByVal Level As Long, parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode)
 
         Dim oCompOcc As Inventor.ComponentOccurrence
-        Dim myPercorsoAs As String
-        Dim myPercorso As String
+        Dim percorsoFile As String
+        Dim estensione As String
 
         Dim nodo As DevExpress.XtraTreeList.Nodes.TreeListNode
 
@@ -207,25 +207,25 @@ FineErrore:
                 'Verifico che il file di riferimento sia leggibile e presente sul disco
             Else
                 'prendo il percorso
-                myPercorsoAs = oCompOcc.ReferencedDocumentDescriptor.FullDocumentName
-                myPercorso = System.IO.Path.GetExtension(myPercorsoAs)
+                percorsoFile = oCompOcc.ReferencedDocumentDescriptor.FullDocumentName
+                estensione = System.IO.Path.GetExtension(percorsoFile)
 
-                If System.IO.File.Exists(myPercorsoAs.Replace(myPercorso, ".idw")) Then
+                If System.IO.File.Exists(percorsoFile.Replace(estensione, ".idw")) Then
                     Dim immagineManual As System.Drawing.Image = icoManual.Images.Item(IndiceImmagine(".IDW"))
-                    nodo = InvTree.AppendNode(New Object() {oCompOcc.ReferencedDocumentDescriptor.DisplayName, immagineManual, myPercorsoAs}, parentNode)
+                    nodo = InvTree.AppendNode(New Object() {oCompOcc.ReferencedDocumentDescriptor.DisplayName, immagineManual, percorsoFile}, parentNode)
                 Else
-                    nodo = InvTree.AppendNode(New Object() {oCompOcc.ReferencedDocumentDescriptor.DisplayName, Nothing, myPercorsoAs}, parentNode)
+                    nodo = InvTree.AppendNode(New Object() {oCompOcc.ReferencedDocumentDescriptor.DisplayName, Nothing, percorsoFile}, parentNode)
                 End If
 
-                nodo.StateImageIndex = IndiceImmagine(UCase(myPercorso))
-                nodo.Tag = "CAD$" & myPercorsoAs
+                nodo.StateImageIndex = IndiceImmagine(UCase(estensione))
+                nodo.Tag = "CAD$" & percorsoFile
 
                 ' aggiungo al listato dei file cad
                 If ListaFileCad.Contains(oCompOcc.ReferencedDocumentDescriptor.DisplayName) Then
 
                     'azioni errore 
                 Else
-                    ListaFileCad.Add(oCompOcc.ReferencedDocumentDescriptor.DisplayName, myPercorsoAs)
+                    ListaFileCad.Add(oCompOcc.ReferencedDocumentDescriptor.DisplayName, percorsoFile)
                 End If
 
                 ' Recursion depth equals the assembly nesting depth.

@@ -386,7 +386,7 @@ Partial Public Class Manuale
         Dim epsL, maxH, rapporto2, xBase, yBase, scala As Double
         Dim nomeFoglio As String
         nomeFoglio = docUId.ToString.Replace(" ", "_")
-        Dim Tipo As String
+        Dim nomeFoglioXls As String
 
 
         ' Sheet names longer than 15 characters are replaced with a counter. nFoglioErr starts as
@@ -394,15 +394,15 @@ Partial Public Class Manuale
         ' "Errore Nome 1".
         If Len(nomeFoglio) > 15 Then
             nFoglioErr = nFoglioErr + 1
-            Tipo = "Errore Nome " & nFoglioErr
+            nomeFoglioXls = "Errore Nome " & nFoglioErr
         Else
-            Tipo = nomeFoglio
+            nomeFoglioXls = nomeFoglio
         End If
 
 
         Dim contenuto As String = "contenuto"
 
-        nuovoFoglio(Tipo, contenuto)
+        nuovoFoglio(nomeFoglioXls, contenuto)
 
 
         Dim picStringInfo As Object
