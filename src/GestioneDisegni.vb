@@ -268,23 +268,23 @@ Public Class GestioneDisegni
         Dim rows() As Integer = gridView1.GetSelectedRows
         Dim drv As DataRow
         Dim rigaIndex As Integer
-        Dim test
+        Dim oShell
         For Each rigaIndex In rows
             drv = gridView1.GetDataRow(rigaIndex)
 
-            test = CreateObject("WScript.Shell")
+            oShell = CreateObject("WScript.Shell")
 
             Dim st As String = """" & pkFullFilePath & """ -add """ & Path.Combine(Directory.GetParent(drv("File PDF").ToString).ToString, "Test.zip") & """ """ & (drv("File PDF").ToString)
             ' Waits for the archive to be written before Explorer is asked to select it.
-            test.Run(st, 1, True)
+            oShell.Run(st, 1, True)
             Process.Start("Explorer.exe", "/select," & Path.Combine(Directory.GetParent(drv("File PDF").ToString).ToString, "Test.zip"))
 
         Next
     End Sub
     Public Sub ZippaFileInCartella(ByVal percorsoCartella)
         Dim nomeFileZip As String
-        Dim test
-        test = CreateObject("WScript.Shell")
+        Dim oShell
+        oShell = CreateObject("WScript.Shell")
         Dim dirInfo As New System.IO.DirectoryInfo(percorsoCartella)
         Dim arrFi() As System.IO.FileInfo = dirInfo.GetFiles("*.*")
         ' The archive sits beside the folder, not inside it. Example: C:\out\lotto_1 gives
@@ -295,8 +295,8 @@ Public Class GestioneDisegni
 
         ' The True argument waits for the zip program to finish, so the archive exists before
         ' CreaMail attaches it.
-        test.Run(st, 1, True)
-        test = Nothing
+        oShell.Run(st, 1, True)
+        oShell = Nothing
 
         CreaMail(nomeFileZip)
 
@@ -374,14 +374,12 @@ Public Class GestioneDisegni
     End Sub
     Public Sub CaricaFileExcel(Optional ByVal foglio As String = "")
         Dim ultimoFoglio As String = "dc"
-        Dim test As String
         ' The sheet asked for is loaded. Else the sheet name written by SalvaLayout is reused, and
         ' "dc" is used when the file does not exist.
         If foglio <> "" Then
             ultimoFoglio = foglio
         ElseIf File.Exists(tmpFileLastSheet) Then
-            test = My.Computer.FileSystem.ReadAllText(tmpFileLastSheet)
-            ultimoFoglio = test
+            ultimoFoglio = My.Computer.FileSystem.ReadAllText(tmpFileLastSheet)
         End If
 
 
