@@ -344,7 +344,7 @@ Public Class GestioneDisegni
         ' line from it.
         pkFullFilePath = Path.Combine(dbiInstallationPath, "schema\PKZIP25.EXE")
     End Sub
-    Private Sub bclick_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+    Private Sub buttonPDF_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
         Dim od As New OpenFileDialog
         Dim percorso = gridView1.EditingValue.ToString
 
@@ -401,10 +401,10 @@ Public Class GestioneDisegni
         gridView1.OptionsView.ColumnAutoWidth = False
         gridView1.BestFitColumns()
 
-        Dim bclick As New RepositoryItemButtonEdit
-        gridControl.RepositoryItems.Add(bclick)
-        AddHandler bclick.ButtonClick, AddressOf bclick_ButtonClick
-        gridView1.Columns("File PDF").ColumnEdit = bclick
+        Dim buttonPDF As New RepositoryItemButtonEdit
+        gridControl.RepositoryItems.Add(buttonPDF)
+        AddHandler buttonPDF.ButtonClick, AddressOf buttonPDF_ButtonClick
+        gridView1.Columns("File PDF").ColumnEdit = buttonPDF
 
         Dim buttonDXF As New RepositoryItemButtonEdit
         gridControl.RepositoryItems.Add(buttonDXF)
