@@ -4,7 +4,6 @@ Imports System.IO
 
 Public Class GestioneDisegni
     Dim wkb
-    Dim dsa As DataSet
     Dim FullFileNameXls As String
     Dim xlsDataTable As DataTable
     Dim startXlsDataTable As DataTable
@@ -33,7 +32,7 @@ Public Class GestioneDisegni
         Form1.RepositoryItemComboBox1.Items.Add("dc")
         Form1.RepositoryItemComboBox1.Items.Add("sp")
         ' With the text editor hidden, the sheet can only be picked from the list.
-        CType(Form1.RepositoryItemComboBox1, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit).TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
+        Form1.RepositoryItemComboBox1.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
 
         Form1.BarEditItem1.EditValue = "dc"
         Form1.BarEditItem1.Caption = "Foglio caricato"
@@ -151,7 +150,7 @@ Public Class GestioneDisegni
                 If File.Exists(fileName) Then
                     Process.Start(fileName)
                 Else
-                    MsgBox(String.Concat("Impossibile trovare il file " & vbCrLf & vbCrLf & fileName), MsgBoxStyle.Information)
+                    MsgBox("Impossibile trovare il file " & vbCrLf & vbCrLf & fileName, MsgBoxStyle.Information)
                 End If
             End If
         Next
@@ -259,9 +258,7 @@ Public Class GestioneDisegni
         xlApp = Nothing
 
         gridControl.DataSource = xlsDataTable
-        startXlsDataTable = New DataTable()
-        ' This refers to the same table as xlsDataTable, not a copy. The table created on the line
-        ' before is discarded.
+        ' This refers to the same table as xlsDataTable, not a copy.
         startXlsDataTable = xlsDataTable
     End Sub
     Public Sub ZippaSelezione()
@@ -351,7 +348,7 @@ Public Class GestioneDisegni
         od.Filter = "file pdf (*.pdf)|*.pdf"
         If percorso <> "" Then
             od.InitialDirectory = Directory.GetParent(percorso).ToString
-            od.FileName = Path.GetFileName(percorso).ToString
+            od.FileName = Path.GetFileName(percorso)
         End If
         If od.ShowDialog = DialogResult.OK Then
             ' The cell is changed only when a different file is picked, so cancelling or
@@ -434,8 +431,8 @@ Public Class GestioneDisegni
                 percorso = percorso.Substring(0, percorso.IndexOf(";"))
             End If
             od.InitialDirectory = Directory.GetParent(percorso).ToString
-            od.FileName = Path.GetFileName(percorso).ToString
-            Dim estensione = Path.GetExtension(percorso).ToString
+            od.FileName = Path.GetFileName(percorso)
+            Dim estensione = Path.GetExtension(percorso)
             Dim indexFilter As Integer
             If estensione.ToUpper = ".DXF" Then
                 indexFilter = 1
