@@ -131,6 +131,7 @@ Partial Public Class Manuale
 
         If TreeList2.Nodes.Count > 0 Then
             TreeList2.Nodes.Clear()
+            Form1.iCreateManual.Enabled = False
         End If
     End Sub
 

@@ -305,10 +305,8 @@ Partial Public Class Manuale
     End Sub
 
     Private Sub TreeList2_NodeChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.NodeChangedEventArgs) Handles TreeList2.NodeChanged
-        If TreeList2.Nodes.Count() > 0 Then
-            ' The create button is only ever enabled here, never disabled.
-            Form1.iCreateManual.Enabled = True
-        End If
+        ' The create button is enabled while the structure has nodes, and disabled when it is left empty.
+        Form1.iCreateManual.Enabled = TreeList2.Nodes.Count() > 0
         Form1.blnManualProjectEdited = True
         ' The "*" after the name marks unsaved changes.
         Form1.Text = "ToDoT - " & System.IO.Path.GetFileNameWithoutExtension(Form1.fullFileNameManuale) & "*"

@@ -156,6 +156,7 @@ Public Class ManualTests
                    f.iNew.PerformClick()
                    Assert.Empty(view.InvTree.Nodes)
                    Assert.Empty(view.TreeList2.Nodes)
+                   Assert.False(f.iCreateManual.Enabled)
                    Assert.Equal("ToDoT - Nuovo progetto manuale", f.Text)
                End Sub)
 
