@@ -193,9 +193,11 @@ Partial Public Class Manuale
     Public Sub GeneraManualeDaAlbero()
         projectId = "ID_progetto"
         ' Each run builds its manual from a new copy of its own template: the workbook of a run
-        ' before is saved and closed, and nuovoFoglio sets Excel up again.
+        ' before is saved and closed, nuovoFoglio sets Excel up again, and the first copy is
+        ' placed as on the first run, with no last sheet of the closed workbook.
         If blnExcelOpen Then wbNew.Close(True)
         blnExcelOpen = False
+        objLastSheet = Nothing
         LeggiNodiManuale(TreeList2.Nodes)
 
     End Sub

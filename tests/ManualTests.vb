@@ -280,43 +280,49 @@ Public Class ManualTests
                    f.iCreateManual.PerformClick()
                End Sub)
         Dim copy = Path.Combine(folder, "Manuale_ID_progetto.xls")
-        Dim deadline = Now.AddSeconds(10)
-        Dim written As Boolean
-        Do
-            ' Read on the UI thread, where the Excel stand-in writes the workbook when the program is idle.
+        Dim firstRun As List(Of String) = Nothing
+        For Each secondRun In {False, True}
+            Dim deadline = Now.AddSeconds(10)
+            Dim written As Boolean = False
+            Do
+                ' Read on the UI thread, where the Excel stand-in writes the workbook when the program is idle.
+                Ui.Run(Sub()
+                           Try
+                               Using s = File.OpenRead(copy), book As New ClosedXML.Excel.XLWorkbook(s)
+                                   If book.Worksheets.Contains("sub.iam_1") Then
+                                       Dim names = book.Worksheets.Select(Function(w) w.Name).ToList()
+                                       ' A second run on the same input builds the same workbook as the first.
+                                       If secondRun Then Assert.Equal(firstRun, names) Else firstRun = names
+                                       Assert.Equal({"Cop Macchina ID_progetto", "sub.iam"}, names.Take(2))
+                                       Assert.Equal({"Cop Modulo sub.iam", "sub.iam_1"}, names.SkipWhile(Function(n) n <> "Cop Modulo sub.iam").Take(2))
+                                       Assert.Equal({"contenuto", "cop macchina", "cop PM", "cop modulo"}, names.Skip(names.Count - 4))
+                                       Dim content = book.Worksheet("sub.iam")
+                                       Assert.Equal("sub.iam", content.Cell("F54").GetString())
+                                       Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
+                                       Assert.Equal({"2", "P-003", "Screw", "4"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(7, c).GetString()))
+                                       Assert.InRange(content.Pictures.Single.Width, 100, 1000)
+                                       Assert.Equal(ClosedXML.Excel.XLBorderStyleValues.Thin, content.Cell(7, 13).Style.Border.RightBorder)
+                                       written = True
+                                   End If
+                               End Using
+                           Catch ex As IOException
+                           End Try
+                       End Sub)
+                If written Then Exit Do
+                Assert.True(Now < deadline, "The manual was not written.")
+                Threading.Thread.Sleep(200)
+            Loop
+            If secondRun Then Exit For
+            Assert.True(File.Exists(Path.Combine(folder, "sub_0.jpg")))
+            Assert.False(File.Exists(Path.Combine(folder, "machine.dwfx")))
+            Assert.Empty(Ui.Messages)
+            Ui.Run(Sub() Assert.NotEqual(FormWindowState.Minimized, f.WindowState))
+            ' A second run works in the Inventor that the first one started.
             Ui.Run(Sub()
-                       Try
-                           Using s = File.OpenRead(copy), book As New ClosedXML.Excel.XLWorkbook(s)
-                               If book.Worksheets.Contains("sub.iam_1") Then
-                                   Dim names = book.Worksheets.Select(Function(w) w.Name).ToList()
-                                   Assert.Equal({"Cop Macchina ID_progetto", "sub.iam"}, names.Take(2))
-                                   Assert.Equal({"Cop Modulo sub.iam", "sub.iam_1"}, names.SkipWhile(Function(n) n <> "Cop Modulo sub.iam").Take(2))
-                                   Assert.Equal({"contenuto", "cop macchina", "cop PM", "cop modulo"}, names.Skip(names.Count - 4))
-                                   Dim content = book.Worksheet("sub.iam")
-                                   Assert.Equal("sub.iam", content.Cell("F54").GetString())
-                                   Assert.Equal({"1", "P-002", "Pin", "1"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(6, c).GetString()))
-                                   Assert.Equal({"2", "P-003", "Screw", "4"}, {9, 10, 11, 13}.Select(Function(c) content.Cell(7, c).GetString()))
-                                   Assert.InRange(content.Pictures.Single.Width, 100, 1000)
-                                   Assert.Equal(ClosedXML.Excel.XLBorderStyleValues.Thin, content.Cell(7, 13).Style.Border.RightBorder)
-                                   written = True
-                               End If
-                           End Using
-                       Catch ex As IOException
-                       End Try
+                       f.iCreateManual.PerformClick()
+                       Assert.Single(Application.OpenForms.Cast(Of Form).Where(Function(w) w.Text = "Autodesk Inventor Professional 2014"))
                    End Sub)
-            If written Then Exit Do
-            Assert.True(Now < deadline, "The manual was not written.")
-            Threading.Thread.Sleep(200)
-        Loop
-        Assert.True(File.Exists(Path.Combine(folder, "sub_0.jpg")))
-        Assert.False(File.Exists(Path.Combine(folder, "machine.dwfx")))
-        Assert.Empty(Ui.Messages)
-        Ui.Run(Sub() Assert.NotEqual(FormWindowState.Minimized, f.WindowState))
-        ' A second run works in the Inventor that the first one started.
-        Ui.Run(Sub()
-                   f.iCreateManual.PerformClick()
-                   Assert.Single(Application.OpenForms.Cast(Of Form).Where(Function(w) w.Text = "Autodesk Inventor Professional 2014"))
-               End Sub)
+        Next
     End Sub
 
     <Fact>
